@@ -70,7 +70,7 @@ Public Class ElectionInformation
   ''' 保持データの等値判定
   ''' </summary>
   ''' <param name="datElections">等値判定利用選挙情報</param>
-  Public Function Equals(ByRef datElections As ElectionInformation) As Boolean
+  Public Overloads Function Equals(ByRef datElections As ElectionInformation) As Boolean
     If datElections Is Nothing Then
       Return False
     End If

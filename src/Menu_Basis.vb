@@ -1,0 +1,20 @@
+''' <summary>メニュー画面の基底フォーム。</summary>
+Public Class Menu_Basis
+    Inherits Form
+
+    Protected Friend WithEvents PnlMenu As Panel
+    Protected Friend WithEvents PnlControl As Panel
+    Protected ReadOnly Index As Integer
+
+    Public Sub New(ByRef intIndex As Integer)
+        Index = intIndex
+        PnlMenu = New Panel
+        PnlControl = New Panel
+        Controls.Add(PnlMenu)
+        Controls.Add(PnlControl)
+        Text = My.Resources.Title
+    End Sub
+
+    Protected Overridable Sub SetMenuButtonEnabledDetails()
+    End Sub
+End Class

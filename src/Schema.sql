@@ -1,0 +1,164 @@
+-- Mirenia database schema for the SQL Server stand-in (MariaDB run with --sql-mode=MSSQL).
+-- stubs/sqlserver-standin.sh drops and re-creates the database `mirenia` and loads this file into it.
+-- It holds only the tables and columns the code reads or writes, plus the rows a job needs to run.
+-- Dialect: [brackets] around names; strings in single quotes (MSSQL mode makes "..." an identifier);
+-- no SELECT TOP (Database.vb turns it into LIMIT); the server and database use utf8mb4.
+-- Tests insert the rows they need themselves.
+
+-- ============================================================================================
+-- Core: log-in, menu restrictions, elections, settings, messages
+-- ============================================================================================
+
+-- Users (Login; ____________.7.vb). 担当者コード … 役職名 may be NULL.
+CREATE TABLE [ユーザー情報] (
+  [ID]          VARCHAR(50)  NOT NULL,
+  [パスワード]  VARCHAR(100) NULL,
+  [グループ]    VARCHAR(50)  NULL,
+  [担当者コード] VARCHAR(50) NULL,
+  [担当者名]    VARCHAR(100) NULL,
+  [組織コード]  VARCHAR(50)  NULL,
+  [組織名]      VARCHAR(100) NULL,
+  [役職コード]  VARCHAR(50)  NULL,
+  [役職名]      VARCHAR(100) NULL,
+  [UpdateTime]  DATETIME     NULL,
+  [UpdateUser]  VARCHAR(50)  NULL,
+  PRIMARY KEY ([ID])
+);
+
+-- Menu restrictions per group (UserAccount.vb). [制限種別]: 'GUEST', 'MASTER', 'POWER', 'PRINT';
+-- [メニュー番号]: the button number (5, 60, 603 …); [制限]: 0 = restricted / disabled, 1 = allowed.
+-- A group with no rows has no restriction.
+CREATE TABLE [グループ情報] (
+  [グループ]     VARCHAR(50) NOT NULL,
+  [制限種別]     VARCHAR(10) NOT NULL,
+  [メニュー番号] INT         NOT NULL,
+  [制限]         INT         NOT NULL,
+  PRIMARY KEY ([グループ], [制限種別], [メニュー番号])
+);
+
+-- Elections (ElectionInformation.GetData; ____________.3.vb).
+CREATE TABLE [選挙情報] (
+  [ID]             INT          NOT NULL,
+  [選挙種別]       INT          NULL,
+  [執行日]         DATETIME     NULL,
+  [選挙正式名称]   VARCHAR(200) NULL,
+  [選挙名称]       VARCHAR(200) NULL,
+  [選挙略称]       VARCHAR(100) NULL,
+  [公示告示日]     DATETIME     NULL,
+  [在外交付開始日] DATETIME     NULL,
+  [交付開始日]     DATETIME     NULL,
+  [交付終了日]     DATETIME     NULL,
+  [受理開始日]     DATETIME     NULL,
+  [期日前開始日]   DATETIME     NULL,
+  [登録基準日]     DATETIME     NULL,
+  [執行日満年齢]   INT          NULL,
+  [予備１]         VARCHAR(200) NULL,
+  [予備２]         VARCHAR(200) NULL,
+  [予備３]         VARCHAR(200) NULL,
+  [UpdateTime]     DATETIME     NULL,
+  [UpdateUser]     VARCHAR(50)  NULL,
+  PRIMARY KEY ([ID])
+);
+
+-- Election kind master: c_key = kind padded to two digits ('01'), c_wk = 選挙区分 code,
+-- c_swk = 名簿区分 code, c_data / c_seki / c_ad = default official / general / short name.
+CREATE TABLE [選挙種別マスタ] (
+  [c_key]  VARCHAR(10)  NOT NULL,
+  [c_data] VARCHAR(200) NULL,
+  [c_seki] VARCHAR(200) NULL,
+  [c_ad]   VARCHAR(200) NULL,
+  [c_wk]   VARCHAR(10)  NULL,
+  [c_swk]  VARCHAR(10)  NULL,
+  PRIMARY KEY ([c_key])
+);
+
+-- 選挙区分 (work kind) names, key not padded ('1').
+CREATE TABLE [選挙区分マスタ] (
+  [c_key]  VARCHAR(10)  NOT NULL,
+  [c_data] VARCHAR(200) NULL,
+  PRIMARY KEY ([c_key])
+);
+
+-- 名簿区分 (list kind) names, key not padded ('0').
+CREATE TABLE [名簿区分マスタ] (
+  [c_key]  VARCHAR(10)  NOT NULL,
+  [c_data] VARCHAR(200) NULL,
+  PRIMARY KEY ([c_key])
+);
+
+-- General-purpose settings (SettingBasis.UpdateTableG; SystemSetting.vb: ID 'SYSTEM' with
+-- [設定端末] NULL, ID 'TERMINAL' with [設定端末] = computer name). No primary key: the code's key
+-- (ID, CodeI, CodeS) repeats across terminals, and [設定端末] may be NULL.
+CREATE TABLE [汎用マスタ] (
+  [ID]         VARCHAR(50)   NOT NULL,
+  [CodeI]      INT           NULL,
+  [CodeS]      VARCHAR(100)  NULL,
+  [DataI]      INT           NULL,
+  [DataS]      VARCHAR(1000) NULL,
+  [DataD]      DATETIME      NULL,
+  [設定端末]   VARCHAR(100)  NULL,
+  [UpdateTime] DATETIME      NULL,
+  [UpdateUser] VARCHAR(50)   NULL
+);
+
+-- Common code table (SettingBasis.UpdateTableS; key c_id, c_key, c_skey). All text.
+-- No primary key: c_skey may be NULL.
+CREATE TABLE [SENCOM] (
+  [c_id]   VARCHAR(50)  NOT NULL,
+  [c_key]  VARCHAR(50)  NULL,
+  [c_skey] VARCHAR(50)  NULL,
+  [c_data] VARCHAR(500) NULL,
+  [c_wk]   VARCHAR(500) NULL,
+  [c_swk]  VARCHAR(500) NULL,
+  [c_ad]   VARCHAR(500) NULL,
+  [c_seki] VARCHAR(500) NULL,
+  [c_scd]  VARCHAR(500) NULL,
+  [c_ad1]  VARCHAR(500) NULL,
+  [c_ad2]  VARCHAR(500) NULL
+);
+
+-- Message texts (MessageDialog.vb; columns as ____________.8.vb copies them). ID = MessageID.
+-- In [メッセージ] '↓' is a line break and {0}, {1} … take the arguments.
+CREATE TABLE [メッセージマスタ] (
+  [ID]                 INT           NOT NULL,
+  [メッセージ]         VARCHAR(1000) NULL,
+  [ボックスタイトル]   VARCHAR(200)  NULL,
+  [画面種別]           INT           NULL,
+  [表示状態]           INT           NULL,
+  [アイコン種別]       INT           NULL,
+  [アイコンファイルパス] VARCHAR(500) NULL,
+  [音声種別]           INT           NULL,
+  [音声ファイルパス]   VARCHAR(500)  NULL,
+  [フラッシュ回数]     INT           NULL,
+  [フラッシュ色1]      INT           NULL,
+  [フラッシュ色2]      INT           NULL,
+  [フラッシュ間隔]     INT           NULL,
+  [ボックス文字色]     INT           NULL,
+  [ボックス背景色]     INT           NULL,
+  [UpdateTime]         DATETIME      NULL,
+  [UpdateUser]         VARCHAR(50)   NULL,
+  PRIMARY KEY ([ID])
+);
+
+-- Core rows: an administrator with no restriction rows, one election and its masters.
+INSERT INTO [ユーザー情報] ([ID], [パスワード], [グループ], [担当者名], [UpdateTime], [UpdateUser])
+VALUES ('admin', 'admin', 'ADMIN', '管理者', '2027-01-01 00:00:00', 'admin');
+
+INSERT INTO [選挙情報] ([ID], [選挙種別], [執行日], [選挙正式名称], [選挙名称], [選挙略称],
+  [公示告示日], [在外交付開始日], [交付開始日], [交付終了日], [受理開始日], [期日前開始日], [登録基準日],
+  [執行日満年齢], [UpdateTime], [UpdateUser])
+VALUES (1, 1, '2027-04-25 00:00:00', '市議会議員一般選挙', '市議会議員選挙', '市議選',
+  '2027-04-18 00:00:00', NULL, '2027-04-18 00:00:00', '2027-04-24 00:00:00', '2027-04-19 00:00:00',
+  '2027-04-19 00:00:00', '2027-04-17 00:00:00', 18, '2027-01-01 00:00:00', 'admin');
+
+INSERT INTO [選挙種別マスタ] ([c_key], [c_data], [c_seki], [c_ad], [c_wk], [c_swk])
+VALUES ('01', '市議会議員一般選挙', '市議会議員選挙', '市議選', '1', '0');
+
+INSERT INTO [選挙区分マスタ] ([c_key], [c_data]) VALUES ('1', '通常選挙');
+
+INSERT INTO [名簿区分マスタ] ([c_key], [c_data]) VALUES ('0', '通常');
+
+-- ============================================================================================
+-- Screens: append one section per screen below this line (a banner like the one above, then
+-- its CREATE TABLE statements, then its rows). Keep everything above unchanged.
+-- ============================================================================================
