@@ -130,6 +130,14 @@ Public Class FormBasisContents
     End Function
 #End Region
 
+#Region "マスタ"
+    ''' <summary>[性別マスタ] の性別（c_key 0/1/2 と名称）。</summary>
+    Protected Function GetMst性別() As CodeItemInteger()
+        Return AppGlobal.DB.GetDataTable("SELECT [c_key],[c_data] FROM [性別マスタ] ORDER BY [c_key];").Rows.Cast(Of DataRow) _
+            .Select(Function(row) New CodeItemInteger(CStr(row("c_data")), CInt(row("c_key")))).ToArray
+    End Function
+#End Region
+
 #Region "SQL 値"
     ''' <summary>日付を SQL の値にします（時刻は切り捨て）。Date.MinValue は NULL です。</summary>
     Public Function GetSqlDayValue(ByVal datValue As Date) As String

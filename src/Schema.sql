@@ -162,3 +162,47 @@ INSERT INTO [名簿区分マスタ] ([c_key], [c_data]) VALUES ('0', '通常');
 -- Screens: append one section per screen below this line (a banner like the one above, then
 -- its CREATE TABLE statements, then its rows). Keep everything above unchanged.
 -- ============================================================================================
+
+-- ---------------------------------------------------------------------------------------------
+-- Areas (Constituency): polling districts, wards, counting districts, constituencies, places.
+CREATE TABLE [投票区情報] (
+  [投票区コード] VARCHAR(10) NOT NULL PRIMARY KEY,
+  [投票区名] VARCHAR(100),
+  [投票所名] VARCHAR(100),
+  [開票区コード] VARCHAR(10),
+  [行政区コード] VARCHAR(10)
+);
+CREATE TABLE [行政区情報] (
+  [行政区コード] VARCHAR(10) NOT NULL PRIMARY KEY,
+  [行政区名] VARCHAR(100),
+  [選挙管理委員長名] VARCHAR(100)
+);
+CREATE TABLE [開票区情報] (
+  [開票区コード] VARCHAR(10) NOT NULL PRIMARY KEY,
+  [開票区名] VARCHAR(100)
+);
+CREATE TABLE [選挙区情報] (
+  [選挙種別] INT NOT NULL,
+  [選挙区コード] VARCHAR(10) NOT NULL,
+  [選挙区名] VARCHAR(100),
+  PRIMARY KEY ([選挙種別], [選挙区コード])
+);
+CREATE TABLE [選挙区内開票区情報] (
+  [選挙種別] INT NOT NULL,
+  [選挙区コード] VARCHAR(10) NOT NULL,
+  [開票区コード] VARCHAR(10) NOT NULL,
+  PRIMARY KEY ([選挙種別], [選挙区コード], [開票区コード])
+);
+CREATE TABLE [受付場所情報] (
+  [受付場所コード] VARCHAR(10) NOT NULL PRIMARY KEY,
+  [受付場所名] VARCHAR(100)
+);
+INSERT INTO [投票区情報] VALUES ('001', '第１投票区', '第１小学校', '01', '01'), ('002', '第２投票区', '第２小学校', '01', '01');
+INSERT INTO [行政区情報] VALUES ('01', '中央区', '選挙 太郎');
+INSERT INTO [開票区情報] VALUES ('01', '第１開票区');
+INSERT INTO [受付場所情報] VALUES ('01', '市役所');
+CREATE TABLE [性別マスタ] (
+  [c_key] INT NOT NULL PRIMARY KEY,
+  [c_data] VARCHAR(10)
+);
+INSERT INTO [性別マスタ] VALUES (0, '‐'), (1, '男'), (2, '女');
