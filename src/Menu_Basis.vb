@@ -17,4 +17,11 @@ Public Class Menu_Basis
 
     Protected Overridable Sub SetMenuButtonEnabledDetails()
     End Sub
+
+    ''' <summary>メニューボタンが開く画面。この版に画面のないボタンは Nothing です。</summary>
+    Protected Overridable Function CreateMenuForm(ByVal strButtonName As String) As Form
+        Select Case strButtonName
+        End Select
+        Return Nothing
+    End Function
 End Class

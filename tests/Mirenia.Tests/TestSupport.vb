@@ -1,9 +1,24 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' テストの共通部品：データベースの行の追加・削除と、表示されたメッセージボックスの記録と自動応答。
 ''' </summary>
 Public Module TestSupport
     ''' <summary>表示されたメッセージボックスの本文。</summary>
     Public ReadOnly Messages As New List(Of String)
+
+    ''' <summary>admin でログインし（AppGlobal が揃います）、開いたメニューを閉じます。</summary>
+    Public Sub SignIn()
+        Dim frm As New Login
+        frm.TxtUserID.Text = "admin"
+        frm.TxtPassword.Text = "admin"
+        frm.BtnLogin.PerformClick()
+        For Each menu In Application.OpenForms.OfType(Of Menu).ToArray
+            menu.DialogResult = DialogResult.Retry
+            menu.Close()
+        Next
+        frm.Dispose()
+    End Sub
 
     ''' <summary>SQL を実行します（値は @p0, @p1 …）。</summary>
     Public Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
