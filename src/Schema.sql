@@ -206,3 +206,78 @@ CREATE TABLE [性別マスタ] (
   [c_data] VARCHAR(10)
 );
 INSERT INTO [性別マスタ] VALUES (0, '‐'), (1, '男'), (2, '女');
+
+-- ---------------------------------------------------------------------------------------------
+-- Voters and their records, shared by the signature, personal information, removal and export screens.
+-- A screen that needs more columns adds them in its own section with ALTER TABLE … ADD COLUMN.
+CREATE TABLE [選挙人台帳] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [投票区コード] VARCHAR(10),
+  [簿冊番号] INT,
+  [頁番号] INT,
+  [行番号] INT,
+  [性別] INT,
+  [カナ氏名] VARCHAR(100),
+  [漢字氏名] VARCHAR(100),
+  [生年月日] INT,
+  [選挙人属性] VARCHAR(10),
+  [現住所１] VARCHAR(200),
+  [現住所２] VARCHAR(200),
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50),
+  PRIMARY KEY ([個人番号], [名簿区分], [執行日])
+);
+CREATE TABLE [選挙人異動情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [異動事由種別] INT NOT NULL,
+  [異動事由コード] INT NOT NULL,
+  [異動届出日] INT,
+  [異動日] INT,
+  [異動処理日] DATETIME,
+  [異動修正区分] INT,
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50)
+);
+CREATE TABLE [異動事由コードマスタ] (
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [異動事由種別] INT NOT NULL,
+  [異動事由コード] INT NOT NULL,
+  [名称] VARCHAR(50),
+  [短縮名] VARCHAR(20),
+  [抄本表記] VARCHAR(20),
+  [優先順位] INT,
+  PRIMARY KEY ([名簿区分], [異動事由種別], [異動事由コード])
+);
+INSERT INTO [異動事由コードマスタ] VALUES
+  ('0', 1, 11, '転入', '転入', '転入', 1),
+  ('0', 2, 21, '転出', '転出', '転出', 2),
+  ('0', 3, 31, '死亡', '死亡', '死亡', 3),
+  ('0', 3, 32, '国籍喪失', '国籍喪失', '国籍喪失', 4),
+  ('0', 3, 33, '４か月抹消', '抹消', '抹消', 5);
+CREATE TABLE [署名簿情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [処理ID] INT NOT NULL,
+  [署名簿記入日] DATETIME,
+  [簿冊番号] INT,
+  [頁番号] INT,
+  [行番号] INT,
+  [照合] INT,
+  [署名簿受付日] DATETIME,
+  [署名簿処理端末] VARCHAR(50),
+  [相違点] VARCHAR(400),
+  [代筆氏名] VARCHAR(100),
+  [代筆住所] VARCHAR(200),
+  [代筆生年月日] VARCHAR(20),
+  [代筆名簿番号] VARCHAR(50),
+  [代筆相違点] VARCHAR(400),
+  [代筆照合] INT,
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50),
+  PRIMARY KEY ([個人番号], [名簿区分], [執行日], [処理ID])
+);
