@@ -12,6 +12,7 @@ Public Module TestSupport
         Dim frm As New Login
         frm.TxtUserID.Text = "admin"
         frm.TxtPassword.Text = "admin"
+        frm.Show()
         frm.BtnLogin.PerformClick()
         For Each menu In Application.OpenForms.OfType(Of Menu).ToArray
             menu.DialogResult = DialogResult.Retry
