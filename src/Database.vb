@@ -123,4 +123,13 @@ Public Class Database
             command.Parameters.AddWithValue("@p" & i, values(i))
         Next
     End Sub
+
+    ''' <summary>
+    ''' Jet（Access）の SQL から主データベースの表 strTable を指す外部参照 " [ODBC;…].[表]" です（先頭は空白）。
+    ''' </summary>
+    Public Function ConcatDatabaseName(ByVal strTable As String) As String
+        Dim builder As New MySqlConnectionStringBuilder(mConnectionString)
+        Return String.Format(" [ODBC;Driver={{MySQL ODBC 8.0 Unicode Driver}};Server={0};Port={1};Database={2};Uid={3};Pwd={4}].[{5}]",
+                             builder.Server, builder.Port, builder.Database, builder.UserID, builder.Password, strTable)
+    End Function
 End Class

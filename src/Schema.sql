@@ -281,3 +281,155 @@ CREATE TABLE [署名簿情報] (
   [UpdateUser] VARCHAR(50),
   PRIMARY KEY ([個人番号], [名簿区分], [執行日], [処理ID])
 );
+
+-- ---------------------------------------------------------------------------------------------
+-- Polling-day export (上流連携_当日用分割処理; ____________.2.vb … .9.vb): the source tables its exports
+-- read that no section above creates. Columns as the exports copy them; NULL where they have a NULL branch.
+CREATE TABLE [入場券返送情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [入場券返送理由] VARCHAR(100) NOT NULL,
+  [入場券返送日] DATETIME,
+  [問い合わせ日] DATETIME,
+  [入場券再発行理由] VARCHAR(100),
+  [入場券再発行日] DATETIME,
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50)
+);
+CREATE TABLE [投票者数情報] (
+  [種別] INT NOT NULL,
+  [選挙ID] INT NOT NULL,
+  [選挙区コード] VARCHAR(10) NOT NULL,
+  [投票場所] VARCHAR(10) NOT NULL,
+  [投票日] DATETIME NOT NULL,
+  [性別] INT NOT NULL,
+  [投票者数] INT NOT NULL,
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50)
+);
+CREATE TABLE [投票録情報] (
+  [選挙ID] INT NOT NULL,
+  [投票日] DATETIME NOT NULL,
+  [投票場所] VARCHAR(10) NOT NULL,
+  [開設場所] VARCHAR(200),
+  [投票開始] DATETIME,
+  [投票終了] DATETIME,
+  [確認者氏名] VARCHAR(100),
+  [確認者住所] VARCHAR(200),
+  [従事者数選管] INT,
+  [従事者数職員] INT,
+  [従事者数他] INT,
+  [従事者数計] INT,
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50)
+);
+CREATE TABLE [投票立会人情報] (
+  [選挙ID] INT NOT NULL,
+  [投票日] DATETIME NOT NULL,
+  [投票場所] VARCHAR(10) NOT NULL,
+  [選任種別] INT NOT NULL,
+  [立会人ID] INT NOT NULL,
+  [立会人名] VARCHAR(100),
+  [党派名] VARCHAR(100),
+  [選任年月日] DATETIME,
+  [立会開始] DATETIME,
+  [立会終了] DATETIME,
+  [参会時刻] DATETIME,
+  [辞職時刻] DATETIME,
+  [辞職事由] VARCHAR(200),
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50)
+);
+CREATE TABLE [投票録集計情報] (
+  [選挙ID] INT NOT NULL,
+  [投票日] DATETIME NOT NULL,
+  [投票場所] VARCHAR(10) NOT NULL,
+  [項目ID] INT NOT NULL,
+  [集計数男] INT,
+  [集計数女] INT,
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50)
+);
+CREATE TABLE [投票情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [選挙ID] INT NOT NULL,
+  [処理ID] INT NOT NULL,
+  [取消日時] DATETIME,
+  [受付区分] VARCHAR(10) NOT NULL,
+  [投票状態] VARCHAR(10) NOT NULL,
+  [投票事由] VARCHAR(10),
+  [名簿対照処理日時] DATETIME,
+  [名簿対照処理端末] VARCHAR(50),
+  [投票日] DATETIME,
+  [投票方法] VARCHAR(10),
+  [投票結果] VARCHAR(10),
+  [投票場所] VARCHAR(10),
+  [投票処理日時] DATETIME,
+  [投票処理端末] VARCHAR(50),
+  [不在請求日] DATETIME,
+  [不在請求方法] VARCHAR(10),
+  [不在請求者区分] VARCHAR(10),
+  [不在交付日] DATETIME,
+  [不在交付方法] VARCHAR(10),
+  [不在交付場所] VARCHAR(10),
+  [不在交付処理日時] DATETIME,
+  [不在交付処理端末] VARCHAR(50),
+  [不在受理日] DATETIME,
+  [不在受理方法] VARCHAR(10),
+  [不在受理結果] VARCHAR(10),
+  [不在受理場所] VARCHAR(10),
+  [不在受理処理日時] DATETIME,
+  [不在受理処理端末] VARCHAR(50),
+  [不在証明書発行] INT,
+  [投票立会人１] VARCHAR(100),
+  [投票立会人２] VARCHAR(100),
+  [代理事由] VARCHAR(200),
+  [代理補助者氏名１] VARCHAR(100),
+  [代理補助者氏名２] VARCHAR(100),
+  [返票事由] VARCHAR(200),
+  [返票受付日] DATETIME,
+  [返票受付場所] VARCHAR(10),
+  [返票受付処理日時] DATETIME,
+  [返票受付処理端末] VARCHAR(50),
+  [拒否理由] VARCHAR(200),
+  [不在施設番号] VARCHAR(20),
+  [不在交付一括処理ID] INT,
+  [不在受理一括処理ID] INT,
+  [不在返票一括処理ID] INT,
+  [カウンタ] INT,
+  [滞在地転送先郵便番号] VARCHAR(10),
+  [滞在地転送先住所１] VARCHAR(200),
+  [滞在地転送先住所２] VARCHAR(200),
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50)
+);
+CREATE TABLE [KEN_add] (
+  [ID] INT NOT NULL,
+  [f1] INT NOT NULL,
+  [f2] VARCHAR(10) NOT NULL,
+  [f3] VARCHAR(10) NOT NULL,
+  [f4] VARCHAR(200) NOT NULL,
+  [f5] VARCHAR(200) NOT NULL,
+  [f6] VARCHAR(200),
+  [f7] VARCHAR(200) NOT NULL,
+  [f8] VARCHAR(200) NOT NULL,
+  [f9] VARCHAR(200),
+  [f10] INT,
+  [f11] INT,
+  [f12] INT,
+  [f13] INT,
+  [f14] INT,
+  [f15] INT
+);
+CREATE TABLE [KEN_add2] (
+  [h1] VARCHAR(50) NOT NULL,
+  [h2] VARCHAR(200),
+  [h3] VARCHAR(200),
+  [h4] VARCHAR(200),
+  [h5] VARCHAR(200),
+  [h6] VARCHAR(200),
+  [h7] VARCHAR(200)
+);
