@@ -11,7 +11,8 @@ Public Class Menu_Basis
     Protected ReadOnly Index As Integer
 
     ''' <summary>メニューボタンが開く画面。ここにないボタンの画面はこの版にありません。</summary>
-    Private Shared ReadOnly MenuForms As New Dictionary(Of String, Func(Of Form))
+    Private Shared ReadOnly MenuForms As New Dictionary(Of String, Func(Of Form)) From {
+        {"BtnMenu623", Function() New 上流連携_当日用分割処理}}
 
     Public Sub New(ByRef intIndex As Integer)
         Index = intIndex
