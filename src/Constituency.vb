@@ -21,6 +21,13 @@ Public Class Constituency
         End Get
     End Property
 
+    ''' <summary>[投票区情報] の行（投票区コード順）</summary>
+    Public ReadOnly Property Polls As DataTable
+        Get
+            Return mPolls
+        End Get
+    End Property
+
     Public Function GetPollsName(ByVal strPollsCode As String) As String
         Return findText(mPolls, "投票区コード", strPollsCode, "投票区名")
     End Function

@@ -12,9 +12,10 @@ Public Module TestSupport
         Dim frm As New Login
         frm.TxtUserID.Text = "admin"
         frm.TxtPassword.Text = "admin"
+        frm.Show()
         frm.BtnLogin.PerformClick()
         For Each menu In Application.OpenForms.OfType(Of Menu).ToArray
-            menu.DialogResult = DialogResult.Retry
+            menu.DialogResult = DialogResult.Cancel ' Retry (logout) would clear AppGlobal.User
             menu.Close()
         Next
         frm.Dispose()
