@@ -13,7 +13,6 @@ Public Module TestSupport
         frm.Show()      ' Mono's PerformClick does nothing on a form that is not shown
         frm.TxtUserID.Text = "admin"
         frm.TxtPassword.Text = "admin"
-        frm.Show()
         frm.BtnLogin.PerformClick()
         For Each menu In Application.OpenForms.OfType(Of Menu).ToArray
             menu.DialogResult = DialogResult.Cancel ' Retry (logout) would clear AppGlobal.User
