@@ -10,13 +10,16 @@ Public Module TestSupport
     ''' <summary>admin でログインし（AppGlobal が揃います）、開いたメニューを閉じます。</summary>
     Public Sub SignIn()
         Dim frm As New Login
+        frm.Show() ' PerformClick は表示中のボタンにだけ効きます
         frm.TxtUserID.Text = "admin"
         frm.TxtPassword.Text = "admin"
         frm.BtnLogin.PerformClick()
+        Dim signedIn As UserAccount = AppGlobal.User ' メニューを閉じるとログアウト扱いで User が消えるので戻します
         For Each menu In Application.OpenForms.OfType(Of Menu).ToArray
             menu.DialogResult = DialogResult.Retry
             menu.Close()
         Next
+        AppGlobal.User = signedIn
         frm.Dispose()
     End Sub
 
