@@ -38,6 +38,8 @@ Partial Class 情報修正_一覧形式_一括登録Basis
         Me.TargetDGV.RowHeadersVisible = False
         Me.TargetDGV.Size = New System.Drawing.Size(964, 490)
         Me.TargetDGV.TabIndex = 5
+        Me.RegisterButton.Location = New System.Drawing.Point(754, 676)
+        Me.CloseButton.Location = New System.Drawing.Point(874, 676)
         Me.ClientSize = New System.Drawing.Size(1004, 728)
         Me.Controls.Add(Me.TargetDGV)
         CType(Me.TargetDGV, System.ComponentModel.ISupportInitialize).EndInit()
