@@ -21,6 +21,8 @@ Public Class Menu_Basis
     ''' <summary>メニューボタンが開く画面。この版に画面のないボタンは Nothing です。</summary>
     Protected Overridable Function CreateMenuForm(ByVal strButtonName As String) As Form
         Select Case strButtonName
+            Case "BtnMenu601"
+                Return New 情報修正_個人情報修正
         End Select
         Return Nothing
     End Function

@@ -281,3 +281,60 @@ CREATE TABLE [署名簿情報] (
   [UpdateUser] VARCHAR(50),
   PRIMARY KEY ([個人番号], [名簿区分], [執行日], [処理ID])
 );
+
+-- ---------------------------------------------------------------------------------------------
+-- Personal information maintenance (情報修正_個人情報修正). The other columns of the voter the screen
+-- shows and writes (its row titles without brackets: （現住所）〒 → 現住所〒, （前住所）住所１ → 前住所１),
+-- the householder 続柄コード, the supplementary record (転出先) and the combo masters (c_key / c_data).
+-- UserAccount.IsLevelReader: a [グループ情報] row ([制限種別] 'READER', [メニュー番号] 0, [制限] 0)
+-- makes its group read-only on this screen. 情報修正_Basis.GetHouseHolderCode: the [汎用マスタ] row
+-- with [ID] 'HOUSEHOLDER' holds in [DataS] the 続柄コード of a householder (no row: no householder box).
+ALTER TABLE [選挙人台帳]
+  ADD COLUMN [在宅代理補助者氏名] VARCHAR(100),
+  ADD COLUMN [登録日] DATETIME,
+  ADD COLUMN [国籍区分] VARCHAR(10),
+  ADD COLUMN [バーコード] VARCHAR(50),
+  ADD COLUMN [住所コード] VARCHAR(20),
+  ADD COLUMN [現住所〒] VARCHAR(10),
+  ADD COLUMN [転入届出日] DATETIME,
+  ADD COLUMN [転入日] DATETIME,
+  ADD COLUMN [前住所自治体コード] VARCHAR(10),
+  ADD COLUMN [前住所〒] VARCHAR(10),
+  ADD COLUMN [前住所１] VARCHAR(200),
+  ADD COLUMN [前住所２] VARCHAR(200),
+  ADD COLUMN [通称名カナ] VARCHAR(100),
+  ADD COLUMN [通称名] VARCHAR(100),
+  ADD COLUMN [世帯コード] VARCHAR(20),
+  ADD COLUMN [世帯主名] VARCHAR(100),
+  ADD COLUMN [在外選挙人証番号] VARCHAR(50),
+  ADD COLUMN [在外選挙人証画像パス] VARCHAR(260),
+  ADD COLUMN [資格区分] VARCHAR(10),
+  ADD COLUMN [修正日] DATETIME,
+  ADD COLUMN [修正理由] VARCHAR(10),
+  ADD COLUMN [特定外字フラグ] INT,
+  ADD COLUMN [予備１] VARCHAR(120),
+  ADD COLUMN [予備２] VARCHAR(120),
+  ADD COLUMN [予備３] VARCHAR(120),
+  ADD COLUMN [予備４] VARCHAR(120),
+  ADD COLUMN [続柄コード] VARCHAR(10);
+CREATE TABLE [選挙人台帳付帯情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [再転入回復日] DATETIME,
+  [異動先自治体コード] VARCHAR(10),
+  [異動先〒] VARCHAR(10),
+  [異動先住所１] VARCHAR(200),
+  [異動先住所２] VARCHAR(200),
+  [UpdateTime] DATETIME,
+  [UpdateUser] VARCHAR(50),
+  PRIMARY KEY ([個人番号], [名簿区分], [執行日])
+);
+CREATE TABLE [国籍マスタ] ([c_key] VARCHAR(10) NOT NULL PRIMARY KEY, [c_data] VARCHAR(100));
+CREATE TABLE [選挙人属性マスタ] ([c_key] VARCHAR(10) NOT NULL PRIMARY KEY, [c_data] VARCHAR(100));
+CREATE TABLE [資格区分マスタ] ([c_key] VARCHAR(10) NOT NULL PRIMARY KEY, [c_data] VARCHAR(100));
+CREATE TABLE [修正理由マスタ] ([c_key] VARCHAR(10) NOT NULL PRIMARY KEY, [c_data] VARCHAR(100));
+INSERT INTO [国籍マスタ] VALUES ('1', '日本');
+INSERT INTO [選挙人属性マスタ] VALUES ('0', '登録'), ('1', '表示'), ('2', '抹消');
+INSERT INTO [資格区分マスタ] VALUES ('0', '有権者'), ('1', '在外');
+INSERT INTO [修正理由マスタ] VALUES ('1', '記載誤り'), ('2', '届出');

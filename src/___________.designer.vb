@@ -1163,4 +1163,54 @@ Partial Class 情報修正_個人情報修正
 
     End Sub
 
+    Protected WithEvents NumberPanel As Mirenia.CustomPanel
+    Protected WithEvents LblIcoBookNum As System.Windows.Forms.Label
+    Protected WithEvents VoteCodeLabel As System.Windows.Forms.Label
+    Protected WithEvents SexCodeLabel As System.Windows.Forms.Label
+    Protected WithEvents ExeDateIDTextbox As Mirenia.ControlBasisTextboxNumberOnly
+    Protected WithEvents ExeDateIDLabel As System.Windows.Forms.Label
+    Protected WithEvents ListLineTextbox As Mirenia.ControlBasisTextboxNumberOnly
+    Protected WithEvents ListPageTextbox As Mirenia.ControlBasisTextboxNumberOnly
+    Protected WithEvents ListBookTextbox As Mirenia.ControlBasisTextboxNumberOnly
+    Protected WithEvents ListLineLabel As System.Windows.Forms.Label
+    Protected WithEvents ListPageLabel As System.Windows.Forms.Label
+    Protected WithEvents ListBookLabel As System.Windows.Forms.Label
+    Protected WithEvents LblIcoPollsCode As System.Windows.Forms.Label
+    Friend WithEvents ListBookIcoLabel As System.Windows.Forms.Label
+    Friend WithEvents ListPageIcoLabel As System.Windows.Forms.Label
+    Friend WithEvents VoteCodeIcoLabel As System.Windows.Forms.Label
+    Friend WithEvents ListLineIcoLabel As System.Windows.Forms.Label
+    Friend WithEvents ExeDateIDIcoLabel As System.Windows.Forms.Label
+    Friend WithEvents SexCodeIcoLabel As System.Windows.Forms.Label
+    Protected WithEvents PersonPanel As Mirenia.CustomPanel
+    Protected WithEvents CollationButton As Mirenia.ControlBasisButton
+    Public WithEvents BirthdayTextBox As Mirenia.ControlBasisTextboxDate
+    Protected WithEvents Birthdaylabel As System.Windows.Forms.Label
+    Public WithEvents NameKanaTextbox As Mirenia.ControlBasisTextbox
+    Protected WithEvents NameKanaLabel As System.Windows.Forms.Label
+    Friend WithEvents PrimPanel As Mirenia.CustomPanel
+    Protected WithEvents PersonNoLabel As System.Windows.Forms.Label
+    Friend WithEvents PersonNoTextbox As Mirenia.ControlBasisTextboxNumberOnly
+    Protected WithEvents NameListDivideLabel As System.Windows.Forms.Label
+    Friend WithEvents NameListDivideCombobox As Mirenia.ControlBasisCombobox
+    Protected WithEvents ExecuteDateLabel As System.Windows.Forms.Label
+    Friend WithEvents PersonInfoPanel As Mirenia.CustomPanel
+    Protected WithEvents PersonInfoDGV As System.Windows.Forms.DataGridView
+    Protected WithEvents ConditionClearButton As ControlBasisButton
+    Protected WithEvents ReCollationButton As ControlBasisButton
+    Friend WithEvents ChangeInfoPanel As Mirenia.CustomPanel
+    Protected WithEvents ChangeInfoDGV As System.Windows.Forms.DataGridView
+    Protected WithEvents UpdateButton As ControlBasisButton
+    Protected WithEvents CloseButton As ControlBasisButton
+    Friend WithEvents ExecuteDateTextbox As ControlBasisTextboxDate
+    Protected WithEvents SexCodeTextbox As ControlBasisTextboxNumberOnly
+    Friend WithEvents colItemname As DataGridViewTextBoxColumn
+    Friend WithEvents colNoeValue As DataGridViewTextBoxColumn
+    Friend WithEvents colElection As DataGridViewTextBoxColumn
+    Protected WithEvents TxtPollsCode As ControlBasisTextboxCodeOnly
+    Friend WithEvents ExecuteDayCombo As ControlBasisCombobox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Protected WithEvents EditButton As ControlBasisButton
 End Class

@@ -179,7 +179,7 @@ Partial Public Class 情報修正_個人情報修正
  Handles MyBase.Load
 
         'エラー表示ダイアログを初期化する
-        Me.InitializeErrorBox(Me, System)
+        Me.InitializeErrorBox(Me, AppGlobal.System)
 
         '画面処理中は常時ポインターを砂時計にする
         Me.Enabled = False
@@ -189,8 +189,8 @@ Partial Public Class 情報修正_個人情報修正
         Me.UseWaitCursor = True
 
         '宛名番号を「所内宛名番号の桁数」まで入力可能にする
-        If System IsNot Nothing Then
-            PersonNoTextbox.MaxLength = System.PlacePersonNumber
+        If AppGlobal.System IsNot Nothing Then
+            PersonNoTextbox.MaxLength = AppGlobal.System.PlacePersonNumber
         End If
 
         ' The designer's border width and color are captured before anything changes them, so the
@@ -323,73 +323,73 @@ Partial Public Class 情報修正_個人情報修正
         Me.stockMasterTable()
 
         'カスタマイズ設定の内容を表示に反映する
-        If System.AcceptTextVote = Nothing Then
+        If AppGlobal.System.AcceptTextVote = Nothing Then
             VoteCodeLabel.Text = String.Empty
             VoteCodeLabel.Enabled = False
             VoteCodeIcoLabel.Enabled = False
             TxtPollsCode.Enabled = False
         Else
-            VoteCodeLabel.Text = System.AcceptTextVote
+            VoteCodeLabel.Text = AppGlobal.System.AcceptTextVote
             VoteCodeLabel.Enabled = True
             VoteCodeIcoLabel.Enabled = True
             TxtPollsCode.Enabled = True
         End If
-        If System.AcceptTextBook = Nothing Then
+        If AppGlobal.System.AcceptTextBook = Nothing Then
             ListBookLabel.Text = String.Empty
             ListBookLabel.Enabled = False
             ListBookIcoLabel.Enabled = False
             ListBookTextbox.Enabled = False
         Else
-            ListBookLabel.Text = System.AcceptTextBook
+            ListBookLabel.Text = AppGlobal.System.AcceptTextBook
             ListBookLabel.Enabled = True
             ListBookIcoLabel.Enabled = True
             ListBookTextbox.Enabled = True
         End If
-        If System.AcceptTextPage = Nothing Then
+        If AppGlobal.System.AcceptTextPage = Nothing Then
             ListPageLabel.Text = String.Empty
             ListPageLabel.Enabled = False
             ListPageIcoLabel.Enabled = False
             ListPageTextbox.Enabled = False
         Else
-            ListPageLabel.Text = System.AcceptTextPage
+            ListPageLabel.Text = AppGlobal.System.AcceptTextPage
             ListPageLabel.Enabled = True
             ListPageIcoLabel.Enabled = True
             ListPageTextbox.Enabled = True
         End If
-        If System.AcceptTextLine = Nothing Then
+        If AppGlobal.System.AcceptTextLine = Nothing Then
             ListLineLabel.Text = String.Empty
             ListLineLabel.Enabled = False
             ListLineIcoLabel.Enabled = False
             ListLineTextbox.Enabled = False
         Else
-            ListLineLabel.Text = System.AcceptTextLine
+            ListLineLabel.Text = AppGlobal.System.AcceptTextLine
             ListLineLabel.Enabled = True
             ListLineIcoLabel.Enabled = True
             ListLineTextbox.Enabled = True
         End If
-        If System.AcceptTextSex = Nothing Then
+        If AppGlobal.System.AcceptTextSex = Nothing Then
             SexCodeLabel.Text = String.Empty
             SexCodeLabel.Enabled = False
             SexCodeIcoLabel.Enabled = False
             SexCodeTextbox.Enabled = False
         Else
-            SexCodeLabel.Text = System.AcceptTextSex
+            SexCodeLabel.Text = AppGlobal.System.AcceptTextSex
             SexCodeLabel.Enabled = True
             SexCodeIcoLabel.Enabled = True
             SexCodeTextbox.Enabled = True
         End If
-        If System.AcceptTextElect = Nothing Then
+        If AppGlobal.System.AcceptTextElect = Nothing Then
             ExeDateIDLabel.Text = String.Empty
             ExeDateIDLabel.Enabled = False
             ExeDateIDIcoLabel.Enabled = False
             ExeDateIDTextbox.Enabled = False
         Else
-            ExeDateIDLabel.Text = System.AcceptTextElect
+            ExeDateIDLabel.Text = AppGlobal.System.AcceptTextElect
             ExeDateIDLabel.Enabled = True
             ExeDateIDIcoLabel.Enabled = True
             ExeDateIDTextbox.Enabled = True
         End If
-        Select Case System.AcceptKanaText
+        Select Case AppGlobal.System.AcceptKanaText
             Case AcceptKanaTextKind.HIRAGANA
                 ' The label is replaced in both directions, so repeated clears leave it in the
                 ' wording of the current setting.

@@ -10,6 +10,7 @@ Public Module TestSupport
     ''' <summary>admin でログインし（AppGlobal が揃います）、開いたメニューを閉じます。</summary>
     Public Sub SignIn()
         Dim frm As New Login
+        frm.Show()      ' Mono's PerformClick does nothing on a form that is not shown
         frm.TxtUserID.Text = "admin"
         frm.TxtPassword.Text = "admin"
         frm.BtnLogin.PerformClick()
