@@ -12,6 +12,7 @@ Public Class Menu_Basis
 
     ''' <summary>メニューボタンが開く画面。ここにないボタンの画面はこの版にありません。</summary>
     Private Shared ReadOnly MenuForms As New Dictionary(Of String, Func(Of Form)) From {
+        {"BtnMenu601", Function() New 情報修正_個人情報修正},
         {"BtnMenu603", Function() New 情報修正_４ヶ月抹消一括},
         {"BtnMenu623", Function() New 上流連携_当日用分割処理}}
 

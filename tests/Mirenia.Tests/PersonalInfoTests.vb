@@ -17,7 +17,6 @@ Public Class PersonalInfoTests
         Run("INSERT INTO [選挙人異動情報] ([個人番号],[名簿区分],[執行日],[異動事由種別],[異動事由コード],[異動届出日],[異動日]) " &
             "VALUES (@p0,'0','2027-04-25',1,11,20270101,20270101);", NO)
         SignIn()
-        AppGlobal.User = New UserAccount With {.UserID = "admin"}   'SignIn がメニューを閉じるとログアウトになるため
         Dim frm As New 情報修正_個人情報修正
         frm.Show()
         Application.DoEvents()
