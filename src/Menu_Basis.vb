@@ -21,6 +21,8 @@ Public Class Menu_Basis
     ''' <summary>メニューボタンが開く画面。この版に画面のないボタンは Nothing です。</summary>
     Protected Overridable Function CreateMenuForm(ByVal strButtonName As String) As Form
         Select Case strButtonName
+            Case "BtnMenu8"
+                Return New 署名簿_検索登録
         End Select
         Return Nothing
     End Function

@@ -281,3 +281,58 @@ CREATE TABLE [署名簿情報] (
   [UpdateUser] VARCHAR(50),
   PRIMARY KEY ([個人番号], [名簿区分], [執行日], [処理ID])
 );
+
+-- ---------------------------------------------------------------------------------------------
+-- Signature book: 署名簿_検索登録 (menu BtnMenu8) and 署名簿_補正登録; FormBasisAccept's voter search.
+-- The related-record tables are created only if another screen's section has not made them.
+CREATE TABLE IF NOT EXISTS [投票情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [選挙ID] INT NOT NULL,
+  [処理ID] INT NOT NULL,
+  [取消日時] DATETIME,
+  [投票事由] VARCHAR(10),
+  [投票方法] VARCHAR(10),
+  [不在施設番号] VARCHAR(20),
+  [不在請求方法] VARCHAR(10),
+  [カウンタ] INT,
+  PRIMARY KEY ([個人番号], [名簿区分], [執行日], [選挙ID], [処理ID])
+);
+CREATE TABLE IF NOT EXISTS [入場券返送情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [入場券返送理由] VARCHAR(10),
+  [入場券返送日] DATETIME,
+  [問い合わせ日] DATETIME,
+  [入場券再発行理由] VARCHAR(10),
+  [入場券再発行日] DATETIME
+);
+CREATE TABLE IF NOT EXISTS [入場券返送理由マスタ] (
+  [c_key] VARCHAR(10) NOT NULL PRIMARY KEY,
+  [c_data] VARCHAR(100)
+);
+CREATE TABLE IF NOT EXISTS [入場券再発行理由マスタ] (
+  [c_key] VARCHAR(10) NOT NULL PRIMARY KEY,
+  [c_data] VARCHAR(100)
+);
+-- 開票区 a reception place (受付場所コード) accepts (iClass.ConvMado_Kai).
+CREATE TABLE IF NOT EXISTS [受付可能開票区情報] (
+  [受付場所コード] VARCHAR(10) NOT NULL,
+  [開票区コード] VARCHAR(10) NOT NULL,
+  PRIMARY KEY ([受付場所コード], [開票区コード])
+);
+-- 照合 choices of 署名簿_補正登録 (CodeI > 0 are offered; '未登録' is the default).
+CREATE TABLE [照合マスタ] (
+  [CodeI] INT NOT NULL PRIMARY KEY,
+  [CodeS] VARCHAR(50)
+);
+INSERT INTO [照合マスタ] VALUES (0, '有効'), (1, '無効'), (2, '未登録');
+-- 照合 choices of the signature grid: CodeI runs 0..n-1 in DataI order; 0 = 有効 (valid).
+INSERT INTO [汎用マスタ] ([ID], [CodeI], [CodeS], [DataI]) VALUES
+  ('SGJ00', 0, '有効', 0), ('SGJ00', 1, '無効', 1), ('SGJ00', 2, '未登録', 2);
+INSERT INTO [メッセージマスタ] ([ID], [メッセージ], [ボックスタイトル], [アイコン種別]) VALUES
+  (1001, '{0}を入力してください。', '入力確認', 2),
+  (9001, '{0}していない情報があります。↓{1}を行いますか？', '画面消去の確認', 4),
+  (9002, '{0}していない情報があります。↓{1}を行いますか？', '画面消去の確認', 4);

@@ -92,8 +92,8 @@ Partial Class 署名簿_検索登録
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "署名簿_検索登録"
         Me.Text = "署名確認・登録"
-        Me.TextCtrlF03 = "生年月日\nクリア"
-        Me.TextF03 = "生年月日\nクリア"
+        Me.TextCtrlF03 = "カナ氏名\nクリア"
+        Me.TextF03 = "カナ氏名\nクリア"
         Me.TextF05 = "登録"
         Me.TextF08 = "名簿外\n登録"
         Me.TextF11 = "帳票印刷"

@@ -204,6 +204,8 @@ Public Class 署名簿_検索登録
         If Not CanAccept(Me.DGVSign.Rows.Count - 1) Then
             FZ = FZ - 1  '最終行は検索行とする
         End If
+        ' CanAccept records the missing numbers; they are reported below as 未入力, not as 不正.
+        Me.wMessageArray = New ArrayList
 
         For FE = 0 To FZ
             ' A colCompare value of "0" marks a row as valid; a second such row stops the save.
@@ -256,7 +258,7 @@ Public Class 署名簿_検索登録
         intLastRow = Me.DGVSign.Rows.Count - 1
         If Not Me.CanAccept(intLastRow) Then
             blnAns = False
-            If Me.DGVSign.Rows(intLastRow).Cells("colBook").Value Is Nothing And CType(Me.DGVSign.Rows(intLastRow).Cells("colBook").Value, Integer) > 0 And Me.DGVSign.Rows(intLastRow).Cells("colLine").Value Is Nothing And CType(Me.DGVSign.Rows(intLastRow).Cells("colLine").Value, Integer) > 0 Then
+            If Me.DGVSign.Rows(intLastRow).Cells("colBook").Value Is Nothing AndAlso CType(Me.DGVSign.Rows(intLastRow).Cells("colBook").Value, Integer) > 0 AndAlso Me.DGVSign.Rows(intLastRow).Cells("colLine").Value Is Nothing AndAlso CType(Me.DGVSign.Rows(intLastRow).Cells("colLine").Value, Integer) > 0 Then
                 blnAns_K = True
             End If
             ' ErrKind builds the message subject: "登録" for the last row, "更新" once for earlier

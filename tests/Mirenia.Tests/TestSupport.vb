@@ -10,11 +10,12 @@ Public Module TestSupport
     ''' <summary>admin でログインし（AppGlobal が揃います）、開いたメニューを閉じます。</summary>
     Public Sub SignIn()
         Dim frm As New Login
+        frm.Show()      ' Mono's PerformClick does nothing on a form that is not shown
         frm.TxtUserID.Text = "admin"
         frm.TxtPassword.Text = "admin"
         frm.BtnLogin.PerformClick()
         For Each menu In Application.OpenForms.OfType(Of Menu).ToArray
-            menu.DialogResult = DialogResult.Retry
+            menu.DialogResult = DialogResult.Cancel ' Retry (logout) would clear AppGlobal.User
             menu.Close()
         Next
         frm.Dispose()
