@@ -434,6 +434,7 @@ CREATE TABLE [KEN_add2] (
   [h7] VARCHAR(200)
 );
 
+-- ---------------------------------------------------------------------------------------------
 -- Personal information maintenance (情報修正_個人情報修正). The other columns of the voter the screen
 -- shows and writes (its row titles without brackets: （現住所）〒 → 現住所〒, （前住所）住所１ → 前住所１),
 -- the householder 続柄コード, the supplementary record (転出先) and the combo masters (c_key / c_data).
@@ -489,3 +490,58 @@ INSERT INTO [国籍マスタ] VALUES ('1', '日本');
 INSERT INTO [選挙人属性マスタ] VALUES ('0', '登録'), ('1', '表示'), ('2', '抹消');
 INSERT INTO [資格区分マスタ] VALUES ('0', '有権者'), ('1', '在外');
 INSERT INTO [修正理由マスタ] VALUES ('1', '記載誤り'), ('2', '届出');
+
+-- ---------------------------------------------------------------------------------------------
+-- Signature book: 署名簿_検索登録 (menu BtnMenu8) and 署名簿_補正登録; FormBasisAccept's voter search.
+-- The related-record tables are created only if another screen's section has not made them.
+CREATE TABLE IF NOT EXISTS [投票情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [選挙ID] INT NOT NULL,
+  [処理ID] INT NOT NULL,
+  [取消日時] DATETIME,
+  [投票事由] VARCHAR(10),
+  [投票方法] VARCHAR(10),
+  [不在施設番号] VARCHAR(20),
+  [不在請求方法] VARCHAR(10),
+  [カウンタ] INT,
+  PRIMARY KEY ([個人番号], [名簿区分], [執行日], [選挙ID], [処理ID])
+);
+CREATE TABLE IF NOT EXISTS [入場券返送情報] (
+  [個人番号] BIGINT NOT NULL,
+  [名簿区分] VARCHAR(2) NOT NULL,
+  [執行日] DATETIME NOT NULL,
+  [入場券返送理由] VARCHAR(10),
+  [入場券返送日] DATETIME,
+  [問い合わせ日] DATETIME,
+  [入場券再発行理由] VARCHAR(10),
+  [入場券再発行日] DATETIME
+);
+CREATE TABLE IF NOT EXISTS [入場券返送理由マスタ] (
+  [c_key] VARCHAR(10) NOT NULL PRIMARY KEY,
+  [c_data] VARCHAR(100)
+);
+CREATE TABLE IF NOT EXISTS [入場券再発行理由マスタ] (
+  [c_key] VARCHAR(10) NOT NULL PRIMARY KEY,
+  [c_data] VARCHAR(100)
+);
+-- 開票区 a reception place (受付場所コード) accepts (iClass.ConvMado_Kai).
+CREATE TABLE IF NOT EXISTS [受付可能開票区情報] (
+  [受付場所コード] VARCHAR(10) NOT NULL,
+  [開票区コード] VARCHAR(10) NOT NULL,
+  PRIMARY KEY ([受付場所コード], [開票区コード])
+);
+-- 照合 choices of 署名簿_補正登録 (CodeI > 0 are offered; '未登録' is the default).
+CREATE TABLE [照合マスタ] (
+  [CodeI] INT NOT NULL PRIMARY KEY,
+  [CodeS] VARCHAR(50)
+);
+INSERT INTO [照合マスタ] VALUES (0, '有効'), (1, '無効'), (2, '未登録');
+-- 照合 choices of the signature grid: CodeI runs 0..n-1 in DataI order; 0 = 有効 (valid).
+INSERT INTO [汎用マスタ] ([ID], [CodeI], [CodeS], [DataI]) VALUES
+  ('SGJ00', 0, '有効', 0), ('SGJ00', 1, '無効', 1), ('SGJ00', 2, '未登録', 2);
+INSERT INTO [メッセージマスタ] ([ID], [メッセージ], [ボックスタイトル], [アイコン種別]) VALUES
+  (1001, '{0}を入力してください。', '入力確認', 2),
+  (9001, '{0}していない情報があります。↓{1}を行いますか？', '画面消去の確認', 4),
+  (9002, '{0}していない情報があります。↓{1}を行いますか？', '画面消去の確認', 4);
