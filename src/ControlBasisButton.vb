@@ -4,53 +4,24 @@
 Public Class ControlBasisButton
     Inherits Button
 
-    Private mBackFocus As Color = Color.Empty
-    Private mForeFocusColor As Color = Color.Empty
-    Private mFocusFont As Font
     Private mBackFocusImage As Image
     Private mDisenabledImage As Image
     Private mIsInvertView As Boolean
     Private mPaintFocusFrame As Boolean
-    Private mUseKeyFocusArrow As Boolean
-    Private mUseKeyFocusEnter As Boolean
-    Private mUseKeyFocusTab As Boolean = True
 
-    Private mHasFocus As Boolean
-    Private mSavedBackColor As Color
-    Private mSavedForeColor As Color
+    Private mFocus As FocusColorState
     Private mSavedFont As Font
     Private mImageSwapped As Boolean
     Private mSavedImage As Image
 
     ''' <summary>Back colour while the button has focus (Empty = unchanged).</summary>
-    Public Property BackFocus() As Color
-        Get
-            Return mBackFocus
-        End Get
-        Set(ByVal value As Color)
-            mBackFocus = value
-        End Set
-    End Property
+    Public Property BackFocus As Color = Color.Empty
 
     ''' <summary>Fore colour while the button has focus (Empty = unchanged).</summary>
-    Public Property ForeFocusColor() As Color
-        Get
-            Return mForeFocusColor
-        End Get
-        Set(ByVal value As Color)
-            mForeFocusColor = value
-        End Set
-    End Property
+    Public Property ForeFocusColor As Color = Color.Empty
 
     ''' <summary>Font while the button has focus (Nothing = unchanged).</summary>
-    Public Property FocusFont() As Font
-        Get
-            Return mFocusFont
-        End Get
-        Set(ByVal value As Font)
-            mFocusFont = value
-        End Set
-    End Property
+    Public Property FocusFont As Font
 
     ''' <summary>Image shown while the button has focus (Nothing = unchanged).</summary>
     Public Property BackFocusImage() As Image
@@ -101,40 +72,19 @@ Public Class ControlBasisButton
     End Property
 
     ''' <summary>Arrow keys move focus (Down/Right next, Up/Left previous); when False they do not.</summary>
-    Public Property UseKeyFocusArrow() As Boolean
-        Get
-            Return mUseKeyFocusArrow
-        End Get
-        Set(ByVal value As Boolean)
-            mUseKeyFocusArrow = value
-        End Set
-    End Property
+    Public Property UseKeyFocusArrow As Boolean
 
     ''' <summary>Enter (Shift+Enter) moves focus to the next (previous) control instead of clicking.</summary>
-    Public Property UseKeyFocusEnter() As Boolean
-        Get
-            Return mUseKeyFocusEnter
-        End Get
-        Set(ByVal value As Boolean)
-            mUseKeyFocusEnter = value
-        End Set
-    End Property
+    Public Property UseKeyFocusEnter As Boolean
 
     ''' <summary>Tab moves focus; when False the Tab key does not leave the button.</summary>
-    Public Property UseKeyFocusTab() As Boolean
-        Get
-            Return mUseKeyFocusTab
-        End Get
-        Set(ByVal value As Boolean)
-            mUseKeyFocusTab = value
-        End Set
-    End Property
+    Public Property UseKeyFocusTab As Boolean = True
 
     Private Sub updateImage()
         Dim want As Image = Nothing
         If Not Me.Enabled Then
             want = mDisenabledImage
-        ElseIf mHasFocus Then
+        ElseIf mFocus.Applied Then
             want = mBackFocusImage
         End If
         If mImageSwapped Then
@@ -154,14 +104,9 @@ Public Class ControlBasisButton
     End Sub
 
     Protected Overrides Sub OnEnter(ByVal e As EventArgs)
-        If Not mHasFocus Then
-            mHasFocus = True
-            mSavedBackColor = Me.BackColor
-            mSavedForeColor = Me.ForeColor
+        If EnterFocusColors(Me, mFocus, BackFocus, ForeFocusColor) Then
             mSavedFont = Me.Font
-            If Not mBackFocus.IsEmpty Then Me.BackColor = mBackFocus
-            If Not mForeFocusColor.IsEmpty Then Me.ForeColor = mForeFocusColor
-            If mFocusFont IsNot Nothing Then Me.Font = mFocusFont
+            If FocusFont IsNot Nothing Then Me.Font = FocusFont
             updateImage()
             Me.Invalidate()
         End If
@@ -169,10 +114,7 @@ Public Class ControlBasisButton
     End Sub
 
     Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-        If mHasFocus Then
-            mHasFocus = False
-            Me.BackColor = mSavedBackColor
-            Me.ForeColor = mSavedForeColor
+        If LeaveFocusColors(Me, mFocus) Then
             Me.Font = mSavedFont
             updateImage()
             Me.Invalidate()
@@ -182,7 +124,7 @@ Public Class ControlBasisButton
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        If mPaintFocusFrame AndAlso mHasFocus Then
+        If mPaintFocusFrame AndAlso mFocus.Applied Then
             Using pen As New Pen(Me.ForeColor, 2)
                 e.Graphics.DrawRectangle(pen, 4, 4, Me.ClientSize.Width - 9, Me.ClientSize.Height - 9)
             End Using
@@ -190,30 +132,7 @@ Public Class ControlBasisButton
     End Sub
 
     Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
-        Dim key As Keys = keyData And Keys.KeyCode
-        If (keyData And (Keys.Control Or Keys.Alt)) = Keys.None Then
-            Dim forward As Boolean = (keyData And Keys.Shift) = Keys.None
-            Dim move As Boolean = False
-            Select Case key
-                Case Keys.Enter
-                    move = mUseKeyFocusEnter
-                Case Keys.Tab
-                    If Not mUseKeyFocusTab Then Return True
-                Case Keys.Up, Keys.Left, Keys.Down, Keys.Right
-                    If Not mUseKeyFocusArrow Then Return True
-                    move = True
-                    forward = (key = Keys.Down OrElse key = Keys.Right)
-            End Select
-            If move Then
-                Dim host As Control = Me.FindForm()
-                If host Is Nothing Then host = Me.Parent
-                If host IsNot Nothing Then
-                    host.SelectNextControl(Me, forward, True, True, True)
-                    Return True
-                End If
-            End If
-        End If
-        Return MyBase.ProcessDialogKey(keyData)
+        Return ProcessFocusKey(Me, keyData, UseKeyFocusEnter, UseKeyFocusTab, UseKeyFocusArrow) OrElse MyBase.ProcessDialogKey(keyData)
     End Function
 
 End Class

@@ -7,8 +7,6 @@ Public Class ControlBasisListBox
 
     Private mSelectionBackColor As Color = SystemColors.Highlight
     Private mSelectionForeColor As Color = SystemColors.HighlightText
-    Private mUseKeyFocusEnter As Boolean
-    Private mUseKeyFocusTab As Boolean = True
 
     Public Sub New()
         MyBase.New()
@@ -39,24 +37,10 @@ Public Class ControlBasisListBox
     End Property
 
     ''' <summary>Enter (Shift+Enter) moves focus to the next (previous) control.</summary>
-    Public Property UseKeyFocusEnter() As Boolean
-        Get
-            Return mUseKeyFocusEnter
-        End Get
-        Set(ByVal value As Boolean)
-            mUseKeyFocusEnter = value
-        End Set
-    End Property
+    Public Property UseKeyFocusEnter As Boolean
 
     ''' <summary>Tab moves focus; when False the Tab key does not leave the control.</summary>
-    Public Property UseKeyFocusTab() As Boolean
-        Get
-            Return mUseKeyFocusTab
-        End Get
-        Set(ByVal value As Boolean)
-            mUseKeyFocusTab = value
-        End Set
-    End Property
+    Public Property UseKeyFocusTab As Boolean = True
 
     Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
         MyBase.OnFontChanged(e)
@@ -79,19 +63,7 @@ Public Class ControlBasisListBox
     End Sub
 
     Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
-        Dim key As Keys = keyData And Keys.KeyCode
-        If (keyData And (Keys.Control Or Keys.Alt)) = Keys.None Then
-            If key = Keys.Enter AndAlso mUseKeyFocusEnter Then
-                Dim host As Control = Me.FindForm()
-                If host Is Nothing Then host = Me.Parent
-                If host IsNot Nothing Then
-                    host.SelectNextControl(Me, (keyData And Keys.Shift) = Keys.None, True, True, True)
-                    Return True
-                End If
-            End If
-            If key = Keys.Tab AndAlso Not mUseKeyFocusTab Then Return True
-        End If
-        Return MyBase.ProcessDialogKey(keyData)
+        Return ProcessFocusKey(Me, keyData, UseKeyFocusEnter, UseKeyFocusTab) OrElse MyBase.ProcessDialogKey(keyData)
     End Function
 
 End Class

@@ -4,37 +4,19 @@
 Public Class ControlButtonMenu
     Inherits Button
 
-    Private mBackFocus As Color = Color.Empty
-    Private mForeFocusColor As Color = Color.Empty
     Private mFlat As Boolean
     Private mNormalImage As Image
     Private mSelectImage As Image
     Private mDisenabledImage As Image
 
-    Private mFocusApplied As Boolean
-    Private mSavedBackColor As Color
-    Private mSavedForeColor As Color
+    Private mFocus As FocusColorState
     Private mHover As Boolean
 
     ''' <summary>Back colour while the button has focus (Empty = unchanged).</summary>
-    Public Property BackFocus() As Color
-        Get
-            Return mBackFocus
-        End Get
-        Set(ByVal value As Color)
-            mBackFocus = value
-        End Set
-    End Property
+    Public Property BackFocus As Color = Color.Empty
 
     ''' <summary>Fore colour while the button has focus (Empty = unchanged).</summary>
-    Public Property ForeFocusColor() As Color
-        Get
-            Return mForeFocusColor
-        End Get
-        Set(ByVal value As Color)
-            mForeFocusColor = value
-        End Set
-    End Property
+    Public Property ForeFocusColor As Color = Color.Empty
 
     ''' <summary>True = FlatStyle.Flat, False = FlatStyle.Standard.</summary>
     Public Property Flat() As Boolean
@@ -81,14 +63,7 @@ Public Class ControlButtonMenu
     End Property
 
     Private Sub updateImage()
-        If mNormalImage Is Nothing AndAlso mSelectImage Is Nothing AndAlso mDisenabledImage Is Nothing Then Return
-        If Not Me.Enabled AndAlso mDisenabledImage IsNot Nothing Then
-            Me.Image = mDisenabledImage
-        ElseIf Me.Enabled AndAlso mHover AndAlso mSelectImage IsNot Nothing Then
-            Me.Image = mSelectImage
-        Else
-            Me.Image = mNormalImage
-        End If
+        ShowStateImage(Me, mHover, mNormalImage, mSelectImage, mDisenabledImage)
     End Sub
 
     Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
@@ -109,22 +84,12 @@ Public Class ControlButtonMenu
     End Sub
 
     Protected Overrides Sub OnEnter(ByVal e As EventArgs)
-        If Not mFocusApplied Then
-            mSavedBackColor = Me.BackColor
-            mSavedForeColor = Me.ForeColor
-            mFocusApplied = True
-            If Not mBackFocus.IsEmpty Then Me.BackColor = mBackFocus
-            If Not mForeFocusColor.IsEmpty Then Me.ForeColor = mForeFocusColor
-        End If
+        EnterFocusColors(Me, mFocus, BackFocus, ForeFocusColor)
         MyBase.OnEnter(e)
     End Sub
 
     Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-        If mFocusApplied Then
-            mFocusApplied = False
-            Me.BackColor = mSavedBackColor
-            Me.ForeColor = mSavedForeColor
-        End If
+        LeaveFocusColors(Me, mFocus)
         MyBase.OnLeave(e)
     End Sub
 

@@ -49,14 +49,7 @@ Public Class ControlToggleMenu
     End Property
 
     Private Sub updateImage()
-        If mNormalImage Is Nothing AndAlso mSelectImage Is Nothing AndAlso mDisenabledImage Is Nothing Then Return
-        If Not Me.Enabled AndAlso mDisenabledImage IsNot Nothing Then
-            Me.Image = mDisenabledImage
-        ElseIf Me.Enabled AndAlso (Me.Checked OrElse mHover) AndAlso mSelectImage IsNot Nothing Then
-            Me.Image = mSelectImage
-        Else
-            Me.Image = mNormalImage
-        End If
+        ShowStateImage(Me, Me.Checked OrElse mHover, mNormalImage, mSelectImage, mDisenabledImage)
     End Sub
 
     Protected Overrides Sub OnCheckedChanged(ByVal e As EventArgs)
