@@ -84,6 +84,8 @@ Public Class FormBasisAccept
     Protected JGyo As String
 
     Private mKeyPersonNumber As Long
+    ''' <summary>表示している選挙人の投票情報（ラベルの印字項目に使います）</summary>
+    Private mVoteInfo As DataTable
     Private mState As FormAcceptStateKind
 #End Region
 
@@ -517,6 +519,7 @@ Public Class FormBasisAccept
         NowDateTime = Date.Now
         LblNow.Text = NowDateTime.ToString("yyyy年M月d日 HH:mm")
         DataVoter = datVoter
+        mVoteInfo = datVoteInfo
         KeyExecuteDay = GetDate(datVoter("執行日"))
         KeyListKindCode = GetString(datVoter("名簿区分"))
         IsAccept = bolAccepted
@@ -607,6 +610,8 @@ Public Class FormBasisAccept
         If Not Accept(bolAccept, bolPrintLabel) Then Return
         ' 登録した内容を表示し直します。
         showVoterByKey(GetLong(DataVoter("個人番号")), GetString(DataVoter("名簿区分")), GetDate(DataVoter("執行日")), True)
+        ' ラベルを印刷する設定なら、登録した選挙人のラベルを執行日の選挙ごとに印刷します。
+        If bolPrintLabel Then PrintAcceptLabels(DataVoter, mVoteInfo, AppGlobal.Election.GetElectionDataArray(KeyExecuteDay), LabelLayoutName)
     End Sub
 
     ''' <summary>表示している選挙人のメモ（相違点）を開きます。</summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 受付画面の基底（FormBasisAcceptBase の残りの部分）：受付種別、マスタの読み込み、背景画像、
+''' 受付画面の基底（FormBasisAcceptBase の残りの部分）：受付種別、マスタの読み込み、受付後のラベルの印刷、背景画像、
 ''' ラベル用のバーコード・名簿番号の文字列、投票情報の名称列。
 ''' </summary>
 Partial Public Class FormBasisAcceptBase
@@ -30,6 +30,41 @@ Partial Public Class FormBasisAcceptBase
                 Mstラベル出力項目(CInt(row("CodeI"))) = CType(row("DataI"), LabelItem)
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' 受付後のラベル：選挙ごとに getPrintLabelLine の７行を１枚にして、既定のプリンタへ１つの文書で印刷します。
+    ''' 文書名はラベルのレイアウト名（空なら「ラベル」）です。行を作れなかった選挙（エラーは表示済み）は印刷しません。
+    ''' </summary>
+    Protected Sub PrintAcceptLabels(ByVal datVoter As DataRow, ByVal datVoteInfo As DataTable, ByVal elections() As ElectionData, ByVal strLayoutName As String)
+        Dim labels As New List(Of String())
+        For Each elec As ElectionData In elections
+            Dim strLines() As String = getPrintLabelLine(datVoter, datVoteInfo, elec.ID, Nothing, Nothing)
+            If strLines IsNot Nothing Then labels.Add(strLines)
+        Next
+        If labels.Count = 0 Then Return
+        Using doc As New Printing.PrintDocument With {.DocumentName = If(String.IsNullOrEmpty(strLayoutName), "ラベル", strLayoutName)}
+            Dim intLabel As Integer = 0
+            AddHandler doc.PrintPage,
+                Sub(sender As Object, e As Printing.PrintPageEventArgs)
+                    ' Mono はプリンタへの文字をポイントで置くため、ポイント単位（1/100 インチ × 0.72）で描きます。
+                    e.Graphics.PageUnit = GraphicsUnit.Point
+                    Using font As New Font("MS UI Gothic", 10.0!)
+                        Dim y As Single = e.MarginBounds.Top * 0.72!
+                        For Each strLine As String In labels(intLabel)
+                            e.Graphics.DrawString(strLine, font, Brushes.Black, e.MarginBounds.Left * 0.72!, y)
+                            y += font.SizeInPoints * 1.5! '行の間隔は文字の大きさの 1.5 倍（ポイント）
+                        Next
+                    End Using
+                    intLabel += 1
+                    e.HasMorePages = intLabel < labels.Count
+                End Sub
+            Try
+                doc.Print()
+            Catch ex As Exception
+                ShowErrorBox(AppGlobal.User, "ラベルの印刷中にエラーが発生しました。", ex)
+            End Try
+        End Using
     End Sub
 
     ''' <summary>画面の背景を My.Resources の画像 strImageName にします（Nothing や見つからない名前なら変えません）。</summary>

@@ -32,6 +32,7 @@ Public Class 署名簿_補正登録
         InitializeComponent()
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
+        Me.KeyPreview = True    'Form_KeyDown で Enter を受けるため
         mKanaName = wKanaName.Trim()
         ' Both arguments must be non-Nothing, since Trim is called on them.
         mBirthDay = wBirthDay.Trim()
@@ -166,6 +167,7 @@ Public Class 署名簿_補正登録
 
         ' 照合情報の取得
         getMasterCheck()
+        mIsEdit = False     '既定の選択は編集ではない
 
     End Sub
 
@@ -282,8 +284,8 @@ Public Class 署名簿_補正登録
             Me.ShowInformationBox(Me, "登録が完了しました。")   ' 確認画面等で使用するメッセージも
         End If
 
-        '厳密にはFixされてない時にも返します
-        If 1 = 1 Then
+        '登録できた時だけ返します
+        If canUpdate Then
             ' ResultBook and ResultPage are the fixed 999 used for the register row, not the
             ' numbers typed in.
             Me.ResultTok = mTokNum
@@ -320,6 +322,7 @@ Public Class 署名簿_補正登録
 
         '照合の取得
         Me.getMasterCheck()
+        mIsEdit = False     '既定の選択は編集ではない
 
     End Sub
 
@@ -677,19 +680,6 @@ Public Class 署名簿_補正登録
         Dim signDay As DateTime
 
 
-        '入力されたデータが存在しない時にのみ実行
-        If Me.isUseData() Then
-
-            '警告メッセージ
-            If TxtPage.Visible Then
-                Me.ShowInformationBox(Me, "入力された簿冊番号・頁番号・行番号はすでに使用されています。")
-            Else
-                Me.ShowInformationBox(Me, "入力された簿冊番号・行番号はすでに使用されています。")
-            End If
-
-            Return SqlArray
-        End If
-
         ' The combo is hidden when there are no 行政区情報 rows, and then every registration goes to
         ' 投票区コード "999".
         If cb_kai.Visible = False Then
@@ -703,6 +693,19 @@ Public Class 署名簿_補正登録
 
         '個人番号の取得
         If Not getPersonalNum(mTokNum) Then
+            Return SqlArray
+        End If
+
+        '入力されたデータが存在しない時にのみ実行（投票区コード・行番号が決まってから）
+        If Me.isUseData() Then
+
+            '警告メッセージ
+            If TxtPage.Visible Then
+                Me.ShowInformationBox(Me, "入力された簿冊番号・頁番号・行番号はすでに使用されています。")
+            Else
+                Me.ShowInformationBox(Me, "入力された簿冊番号・行番号はすでに使用されています。")
+            End If
+
             Return SqlArray
         End If
 
@@ -822,7 +825,7 @@ Public Class 署名簿_補正登録
         ' An aggregate without GROUP BY yields one row, so canSet becomes True whenever the query
         ' runs.
         If dt.Rows.Count > 0 Then
-            mPersonalNum = GetLong(dt.Rows(0)("個人番号生成"))
+            mPersonalNum = If(IsDBNull(dt.Rows(0)("個人番号生成")), 1, GetLong(dt.Rows(0)("個人番号生成")))   '台帳が空なら 1
             canSet = True
         End If
 
@@ -895,11 +898,11 @@ Public Class 署名簿_補正登録
             strSql &= "選挙人台帳.頁番号,"
         End If
         strSql &= "選挙人台帳.行番号,"
-        ' This is True when a register row with 投票区コード '999' and the current mLineNum exists, or
-        ' when a signature-book row already holds the typed book and line.
+        ' This is True when a register row with mTokNum and the new mLineNum exists, or when a
+        ' signature-book row already holds the typed book and line.
         strSql &= "署名簿情報.簿冊番号 AS[署名簿冊],署名簿情報.頁番号 AS[署名頁],署名簿情報.行番号 AS[署名行]"
         strSql &= " FROM 選挙人台帳 LEFT JOIN 署名簿情報 ON 署名簿情報.個人番号 = 選挙人台帳.個人番号"
-        strSql &= " WHERE (投票区コード = '999'"
+        strSql &= " WHERE (投票区コード = '" & mTokNum & "'"
         If Not AppGlobal.System.AcceptTextBook = Nothing Then
             strSql &= " AND 選挙人台帳.簿冊番号 = 999"
         End If
