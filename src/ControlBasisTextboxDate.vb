@@ -1,15 +1,16 @@
 ''' <summary>
-''' Date text box: on leaving, the text is completed by AppGlobal.Format.ActionDateControlLostFocus.
+''' Date text box: on losing focus, after the form's own LostFocus handlers, the text is completed by
+''' AppGlobal.Format.ActionDateControlLostFocus.
 ''' </summary>
 Public Class ControlBasisTextboxDate
     Inherits ControlBasisTextbox
 
-    Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+    Protected Overrides Sub OnLostFocus(ByVal e As EventArgs)
+        MyBase.OnLostFocus(e)
         If AppGlobal.Format IsNot Nothing Then
             Dim strValue As String = AppGlobal.Format.ActionDateControlLostFocus(Me.Text)
             If strValue IsNot Nothing AndAlso strValue <> Me.Text Then Me.Text = strValue
         End If
-        MyBase.OnLeave(e)
     End Sub
 
 End Class

@@ -77,10 +77,16 @@ Public Class SignatureExtrasTests
     <Fact>
     Public Sub NewSignerGetsTheNextLineOfTheCountingDistrictsPollsCode()
         Dim line = Reset() + 1
+        ' 署名記入日の MMdd は今日にいちばん近いその日です（１～４月・９～１２月なら年をまたぎます）。
+        Dim near = Date.Today.AddMonths(If(Date.Today.Month >= 7, 5, -5))
         Using d = OpenDialog()
+            d.TxtSignDay.Focus()
+            d.TxtSignDay.Text = near.ToString("MMdd")
+            d.TxtBook.Focus()
             Register(d, 5)
             Assert.Equal({"999", "999", "999", CStr(line)}, {d.ResultTok, d.ResultBook, d.ResultPage, d.ResultLine})
         End Using
+        Assert.Equal(near, AppGlobal.DB.GetDataTable("SELECT [署名簿記入日] FROM [署名簿情報] WHERE [簿冊番号] = 991 AND [行番号] = 5;").Rows(0)(0))
         ' 端末の受付場所が開票区 92 を受け付けるなら、投票区コードは末尾の 2 と "99"、行番号はその投票区の次の番号です。
         Dim terminal = AppGlobal.Terminal.ComputerName
         Dim cleanup = Sub() Run("DELETE FROM [汎用マスタ] WHERE [ID] = 'TERMINAL' AND [CodeS] = 'AcceptPlaceCode' AND [設定端末] = @p0; DELETE FROM [受付可能開票区情報] WHERE [受付場所コード] = 'T9';" &
