@@ -220,14 +220,14 @@ Public Class FormBasisAccept
         FunctionButtons = New ControlFunctionButtons With {.Location = New Point(10, 576)}
 
         ' 下端：個人番号（バーコード）、状態表示
-        LblHPersonNumber = newLabel(Me, "個人番号", 7, 640, True)
-        TxtPersonNumber = New ControlBasisTextbox With {.Location = New Point(72, 637), .Width = 105}
-        LblFamilyBarcode = newLabel(Me, "世帯", 7, 640, True)
+        LblHPersonNumber = newLabel(Me, "個人番号", 7, 633, True)
+        TxtPersonNumber = New ControlBasisTextbox With {.Location = New Point(72, 630), .Width = 105}
+        LblFamilyBarcode = newLabel(Me, "世帯", 7, 633, True)
         LblFamilyBarcode.Visible = False
-        TxtFamilyBarcode = New ControlBasisTextbox With {.Location = New Point(72, 637), .Width = 105, .Visible = False}
-        LblStateBar = newLabel(Me, "", 184, 640, True)
-        LblPrinter = newLabel(Me, "", 781, 640, True)
-        LblVoterEnabled = newLabel(Me, "", 884, 640, True)
+        TxtFamilyBarcode = New ControlBasisTextbox With {.Location = New Point(72, 630), .Width = 105, .Visible = False}
+        LblStateBar = newLabel(Me, "", 184, 633, True)
+        LblPrinter = newLabel(Me, "", 781, 633, True)
+        LblVoterEnabled = newLabel(Me, "", 884, 633, True)
 
         Me.Controls.AddRange(New Control() {PnlTitle, PnlNumber, PnlPersonal, PnlDetails, PnlAccept, DgvElectionList,
                                             BtnElectionListWide, BtnElectionListNarrow, FunctionButtons, TxtPersonNumber, TxtFamilyBarcode})

@@ -384,23 +384,23 @@ Partial Class 署名簿_Basis
         'LblPrinter
         '
         Me.LblPrinter.Cursor = System.Windows.Forms.Cursors.Arrow
-        Me.LblPrinter.Location = New System.Drawing.Point(781, 636)
+        Me.LblPrinter.Location = New System.Drawing.Point(781, 629)
         Me.LblPrinter.Text = ""
         '
         'LblVoterEnabled
         '
-        Me.LblVoterEnabled.Location = New System.Drawing.Point(884, 636)
+        Me.LblVoterEnabled.Location = New System.Drawing.Point(884, 629)
         '
         'LblStateBar
         '
-        Me.LblStateBar.Location = New System.Drawing.Point(184, 636)
+        Me.LblStateBar.Location = New System.Drawing.Point(184, 629)
         Me.LblStateBar.Size = New System.Drawing.Size(590, 22)
         '
         'TxtPersonNumber
         '
         Me.TxtPersonNumber.BackFocusColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(229, Byte), Integer), CType(CType(191, Byte), Integer))
         Me.TxtPersonNumber.ForeFocusColor = System.Drawing.Color.FromArgb(CType(CType(177, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(3, Byte), Integer))
-        Me.TxtPersonNumber.Location = New System.Drawing.Point(72, 637)
+        Me.TxtPersonNumber.Location = New System.Drawing.Point(72, 630)
         Me.TxtPersonNumber.MaxLength = 100
         Me.TxtPersonNumber.PermitChars = "0123456789"
         Me.TxtPersonNumber.ReadOnly = False
@@ -411,17 +411,17 @@ Partial Class 署名簿_Basis
         '
         'TxtFamilyBarcode
         '
-        Me.TxtFamilyBarcode.Location = New System.Drawing.Point(72, 637)
+        Me.TxtFamilyBarcode.Location = New System.Drawing.Point(72, 630)
         Me.TxtFamilyBarcode.UseKeyFocusEnter = True
         Me.TxtFamilyBarcode.UseKeyFocusTab = False
         '
         'LblFamilyBarcode
         '
-        Me.LblFamilyBarcode.Location = New System.Drawing.Point(7, 640)
+        Me.LblFamilyBarcode.Location = New System.Drawing.Point(7, 633)
         '
         'LblHPersonNumber
         '
-        Me.LblHPersonNumber.Location = New System.Drawing.Point(7, 640)
+        Me.LblHPersonNumber.Location = New System.Drawing.Point(7, 633)
         '
         'DGVSign
         '
