@@ -493,31 +493,7 @@ INSERT INTO [修正理由マスタ] VALUES ('1', '記載誤り'), ('2', '届出'
 
 -- ---------------------------------------------------------------------------------------------
 -- Signature book: 署名簿_検索登録 (menu BtnMenu8) and 署名簿_補正登録; FormBasisAccept's voter search.
--- The related-record tables are created only if another screen's section has not made them.
-CREATE TABLE IF NOT EXISTS [投票情報] (
-  [個人番号] BIGINT NOT NULL,
-  [名簿区分] VARCHAR(2) NOT NULL,
-  [執行日] DATETIME NOT NULL,
-  [選挙ID] INT NOT NULL,
-  [処理ID] INT NOT NULL,
-  [取消日時] DATETIME,
-  [投票事由] VARCHAR(10),
-  [投票方法] VARCHAR(10),
-  [不在施設番号] VARCHAR(20),
-  [不在請求方法] VARCHAR(10),
-  [カウンタ] INT,
-  PRIMARY KEY ([個人番号], [名簿区分], [執行日], [選挙ID], [処理ID])
-);
-CREATE TABLE IF NOT EXISTS [入場券返送情報] (
-  [個人番号] BIGINT NOT NULL,
-  [名簿区分] VARCHAR(2) NOT NULL,
-  [執行日] DATETIME NOT NULL,
-  [入場券返送理由] VARCHAR(10),
-  [入場券返送日] DATETIME,
-  [問い合わせ日] DATETIME,
-  [入場券再発行理由] VARCHAR(10),
-  [入場券再発行日] DATETIME
-);
+-- 投票情報 and 入場券返送情報 are made in the export section above.
 CREATE TABLE IF NOT EXISTS [入場券返送理由マスタ] (
   [c_key] VARCHAR(10) NOT NULL PRIMARY KEY,
   [c_data] VARCHAR(100)
