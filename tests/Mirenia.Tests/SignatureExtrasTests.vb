@@ -77,7 +77,7 @@ Public Class SignatureExtrasTests
     <Fact>
     Public Sub NewSignerGetsTheNextLineOfTheCountingDistrictsPollsCode()
         Dim line = Reset() + 1
-        ' 署名記入日の MMdd は今日にいちばん近いその日です（１～４月・９～１２月なら年をまたぎます）。
+        ' 署名記入日の MMdd は今日にいちばん近いその日です（１～５月・８～１２月なら年をまたぎます）。
         Dim near = Date.Today.AddMonths(If(Date.Today.Month >= 7, 5, -5))
         Using d = OpenDialog()
             d.TxtSignDay.Focus()
