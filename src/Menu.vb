@@ -33,6 +33,12 @@ Public Class Menu
                 btn(0).Enabled = False
             End If
         Next
+        For i As Integer = 0 To intPowerUserRestrictIndex.Count - 1
+            btn = Me.Controls.Find("BtnMenu" & intPowerUserRestrictIndex(i), True)
+            If intPowerUserRestrict(i).Equals(0) And btn.Count > 0 Then
+                btn(0).Enabled = False
+            End If
+        Next
         For i As Integer = 0 To intMasterUserRestrictIndex.Count - 1
             btn = Me.Controls.Find("BtnMenu" & intMasterUserRestrictIndex(i), True)
             If blnMasterUserRestrict(i) = False And btn.Count > 0 Then

@@ -13,11 +13,12 @@ Public Class MenuTests
         Run("DELETE FROM [ユーザー情報] WHERE [ID] = 'menuuser';")
         Run("DELETE FROM [グループ情報] WHERE [グループ] = 'MENUG';")
         Run("INSERT INTO [ユーザー情報] ([ID],[パスワード],[グループ]) VALUES ('menuuser', 'pw', 'MENUG');")
-        Run("INSERT INTO [グループ情報] VALUES ('MENUG', 'GUEST', 603, 0), ('MENUG', 'GUEST', 601, 1), ('MENUG', 'PRINT', 0, 0);")
+        Run("INSERT INTO [グループ情報] VALUES ('MENUG', 'GUEST', 603, 0), ('MENUG', 'GUEST', 601, 1), ('MENUG', 'PRINT', 0, 0), ('MENUG', 'POWER', 623, 0);")
         Dim menu = OpenMenuAs("menuuser")
         Try
             Assert.False(menu.BtnMenu603.Enabled)
             Assert.False(menu.BtnMenu5.Enabled)
+            Assert.False(menu.BtnMenu623.Enabled)
             Assert.True(menu.BtnMenu601.Enabled)
             Assert.True(menu.BtnMenu8.Enabled)
         Finally
