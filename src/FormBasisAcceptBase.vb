@@ -179,7 +179,9 @@ Partial Public Class FormBasisAcceptBase
                                     strR = GetString(datR(0)("投票方法T")).Trim
                                 End If
                             Case LabelItem.人数カウンタ
-                                strR = GetString(datR(0)("カウンタ")).Trim
+                                If datR.Length > 0 Then
+                                    strR = GetString(datR(0)("カウンタ")).Trim
+                                End If
                             Case LabelItem.請求方法
                                 If datR.Length > 0 Then
                                     strR = GetString(datR(0)("不在請求方法T")).Trim

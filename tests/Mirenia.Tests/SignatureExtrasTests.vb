@@ -131,10 +131,11 @@ Public Class SignatureExtrasTests
     <Fact>
     Public Sub LabelLinesHoldTheItemsTheLabelSettingsSelect()
         Reset()
-        ' 1 行目：漢字氏名 + 追記 性別MF表記、2 行目：カナ氏名全角、3 行目：生年月日、6 行目：半角空白、ほかはなし
+        ' 1 行目：漢字氏名 + 追記 性別MF表記、2 行目：カナ氏名全角、3 行目：生年月日、4 行目：人数カウンタ（投票の記録がなければ空）、
+        ' 6 行目：半角空白、ほかはなし
         Run("DELETE FROM [汎用マスタ] WHERE [ID] = 'LABEL';")
         Run("INSERT INTO [汎用マスタ] ([ID],[CodeS],[CodeI],[DataI]) VALUES ('LABEL','Item',0,2),('LABEL','Append',0,12),('LABEL','Item',1,4)," &
-            "('LABEL','Item',2,5),('LABEL','Item',3,0),('LABEL','Item',4,0),('LABEL','Item',5,23),('LABEL','Item',6,0);")
+            "('LABEL','Item',2,5),('LABEL','Item',3,26),('LABEL','Item',4,0),('LABEL','Item',5,23),('LABEL','Item',6,0);")
         Try
             Using frm As New 署名簿_検索登録
                 frm.Show() ' 初期化でラベルの設定を読みます
