@@ -93,6 +93,7 @@ Public Partial Class 署名簿_Basis
         'データグリッドにデータ表示
         '署名簿情報を検索
         Me.DataSign = Me.GetSignInfo(Me.GetLong(datVoter("個人番号")), Me.GetString(datVoter("名簿区分")), Me.GetDate(datVoter("執行日")))
+        If Me.DataSign Is Nothing Then Me.DataSign = New DataTable
 
         Dim iCntRow As Integer
         ' The loop runs one step past the last record, so the grid always ends with one extra row
@@ -187,9 +188,9 @@ Public Partial Class 署名簿_Basis
         Next iCntRow
 
         '後検索処理を行った場合、末尾の新規行を削除する
-        If Me.IsSearchAgain Then
+        If Me.IsSearchAgain AndAlso Me.DataSign.Rows.Count > 0 Then
             ' After a repeated search the trailing blank row is removed, so only stored records
-            ' remain.
+            ' remain. With none stored, the blank row stays.
             Me.DGVSign.Rows.RemoveAt(Me.DGVSign.Rows.Count - 1)
             Me.DGVSign.Visible = True
             Me.DGVSign.Select()
@@ -979,7 +980,7 @@ Public Partial Class 署名簿_Basis
         Dim wStrSQL As String
 
         wStrSQL = "DELETE FROM [署名簿情報]"
-        wStrSQL &= " WHERE [個人番号] = " & Me.GetInteger(Me.DataVoter("個人番号")) & ""
+        wStrSQL &= " WHERE [個人番号] = " & Me.GetLong(Me.DataVoter("個人番号")) & ""
         wStrSQL &= " AND [名簿区分] = '" & Me.ToSqlText(Me.GetString(Me.DataVoter("名簿区分"))) & "'"
         wStrSQL &= " AND [執行日] = " & Me.GetSqlDayValue(Me.GetDate(Me.DataVoter("執行日")))
         wSqlArray.Add(wStrSQL)
@@ -1239,17 +1240,17 @@ Public Partial Class 署名簿_Basis
         For processID As Integer = 0 To Me.DGVSign.Rows.Count - 1
 
             '処理ID毎に入力された内容を取得する
-            If Me.DGVSign.Rows(processID).Cells("colBook").Value Is Nothing Then
+            If Me.GetString(Me.DGVSign.Rows(processID).Cells("colBook").Value) = "" Then
                 wBook = Integer.MinValue
             Else
                 wBook = Me.DGVSign.Rows(processID).Cells("colBook").Value
             End If
-            If Me.DGVSign.Rows(processID).Cells("colPage").Value Is Nothing Then
+            If Me.GetString(Me.DGVSign.Rows(processID).Cells("colPage").Value) = "" Then
                 wPage = Integer.MinValue
             Else
                 wPage = Me.DGVSign.Rows(processID).Cells("colPage").Value
             End If
-            If Me.DGVSign.Rows(processID).Cells("colLine").Value Is Nothing Then
+            If Me.GetString(Me.DGVSign.Rows(processID).Cells("colLine").Value) = "" Then
                 wLine = Integer.MinValue
             Else
                 wLine = Me.DGVSign.Rows(processID).Cells("colLine").Value
@@ -1266,14 +1267,14 @@ Public Partial Class 署名簿_Basis
             wSqlStr &= " AND 簿冊番号 = " & wBook & ""
             wSqlStr &= " AND 頁番号 = " & wPage & ""
             wSqlStr &= " AND 行番号 = " & wLine & ""
-            wSqlStr &= " AND 個人番号 = " & Me.GetInteger(Me.DataVoter("個人番号")) & ")"
+            wSqlStr &= " AND 個人番号 = " & Me.GetLong(Me.DataVoter("個人番号")) & ")"
 
             wSqlStr &= " OR"
 
             wSqlStr &= " (簿冊番号 = " & wBook & ""
             wSqlStr &= " AND 頁番号 = " & wPage & ""
             wSqlStr &= " AND 行番号 = " & wLine & ""
-            wSqlStr &= " AND NOT 個人番号 = " & Me.GetInteger(Me.DataVoter("個人番号")) & ")"
+            wSqlStr &= " AND NOT 個人番号 = " & Me.GetLong(Me.DataVoter("個人番号")) & ")"
 
             ListStrCnt.Add(wSqlStr)
         Next processID
@@ -1286,11 +1287,16 @@ Public Partial Class 署名簿_Basis
         '既にレコードに追加された各処理ID毎の文字列で順次検索する
         For checkExistCount = 0 To ListStrCnt.Count - 1
             data = Me.getTableData(CStr(ListStrCnt(checkExistCount)), "署名簿情報検索中にエラーが発生しました。")
+            If data Is Nothing Then Return False
             If data.Rows.Count > 0 Then
+                ' The query of the dropped row is gone from the list, so later queries sit one
+                ' place above their grid row.
+                Dim gridRow As Integer = checkExistCount
+                If Not wRowCount.Equals(Integer.MinValue) AndAlso checkExistCount >= wRowCount Then gridRow += 1
                 Me.DGVSign.Select()
                 Me.Refresh()
-                Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colBook").Index, checkExistCount)
-                Me.DGVSign.Rows(checkExistCount).Selected = True
+                Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colBook").Index, gridRow)
+                Me.DGVSign.Rows(gridRow).Selected = True
                 ExistCheckOK = False
                 Exit For
             End If

@@ -142,6 +142,7 @@ Public Class 署名簿_検索登録
             MyBase.BtnSearch.PerformClick()
 
         End If
+        FormH1410.Dispose()
 
     End Sub
 
@@ -258,7 +259,7 @@ Public Class 署名簿_検索登録
         intLastRow = Me.DGVSign.Rows.Count - 1
         If Not Me.CanAccept(intLastRow) Then
             blnAns = False
-            If Me.DGVSign.Rows(intLastRow).Cells("colBook").Value Is Nothing AndAlso CType(Me.DGVSign.Rows(intLastRow).Cells("colBook").Value, Integer) > 0 AndAlso Me.DGVSign.Rows(intLastRow).Cells("colLine").Value Is Nothing AndAlso CType(Me.DGVSign.Rows(intLastRow).Cells("colLine").Value, Integer) > 0 Then
+            If Me.GetInteger(Me.DGVSign.Rows(intLastRow).Cells("colBook").Value) <= 0 AndAlso Me.GetInteger(Me.DGVSign.Rows(intLastRow).Cells("colLine").Value) <= 0 Then
                 blnAns_K = True
             End If
             ' ErrKind builds the message subject: "登録" for the last row, "更新" once for earlier
@@ -325,7 +326,7 @@ Public Class 署名簿_検索登録
         If blnAns Then
 
             ' Book and line come from the last grid row, the one being registered.
-            BookNum = CType(Me.DGVSign.Rows(Me.DGVSign.Rows.Count - 1).Cells("colBook").Value, Integer)
+            BookNum = Me.GetInteger(Me.DGVSign.Rows(Me.DGVSign.Rows.Count - 1).Cells("colBook").Value)
             JGyo = Convert.ToString(Me.DGVSign.Rows(intLastRow).Cells("colLine").Value)
 
         End If

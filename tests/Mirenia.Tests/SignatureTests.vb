@@ -14,12 +14,12 @@ Public Class SignatureTests
     End Sub
 
     ''' <summary>署名簿の行を入れます（頁番号は画面と同じく空 = Integer.MinValue）。</summary>
-    Private Shared Sub AddSign(ByVal person As Integer, ByVal id As Integer, ByVal book As Integer, ByVal line As Integer, ByVal compare As Integer)
+    Private Shared Sub AddSign(ByVal person As Long, ByVal id As Integer, ByVal book As Integer, ByVal line As Integer, ByVal compare As Integer)
         Run("INSERT INTO [署名簿情報] ([個人番号],[名簿区分],[執行日],[処理ID],[簿冊番号],[頁番号],[行番号],[照合]) VALUES (@p0,'0','2027-04-25',@p1,@p2,@p3,@p4,@p5);",
             person, id, book, Integer.MinValue, line, compare)
     End Sub
 
-    Private Shared Function Signs(ByVal person As Integer) As DataTable
+    Private Shared Function Signs(ByVal person As Long) As DataTable
         Return AppGlobal.DB.GetDataTable("SELECT * FROM [署名簿情報] WHERE [個人番号] = @p0 ORDER BY [処理ID];", person)
     End Function
 
@@ -74,6 +74,50 @@ Public Class SignatureTests
                 Assert.Contains(Messages, Function(m) m.Contains(c.Item2))
                 Assert.Equal(1, Signs(900002).Rows.Count)
             Next
+        End Using
+    End Sub
+
+    ''' <summary>処理ID:行番号 の並び</summary>
+    Private Shared Function Lines(ByVal person As Long) As String()
+        Return Signs(person).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("処理ID")) & ":" & CStr(r("行番号"))).ToArray
+    End Function
+
+    <Fact>
+    Public Sub RegisteredRowsAreUpdatedWhileTheEntryRowIsLeftBlank()
+        Reset()
+        AddSign(900002, 1, 5, 9, 0)
+        Using frm = Open(2)
+            frm.DGVSign.Rows(0).Cells("colLine").Value = "11"
+            Messages.Clear()
+            Answering(DialogResult.Yes, Sub() frm.BtnAccept.PerformClick())
+            Assert.Contains(Messages, Function(m) m.Contains("登録済みの署名情報の更新"))
+            Assert.Equal({"1:11"}, Lines(900002))
+        End Using
+        ' 個人番号が Integer に収まらない選挙人も、登録で前の行を置き換えます（重複しません）。
+        Run("DELETE FROM [署名簿情報] WHERE [個人番号] = 3000000001; DELETE FROM [選挙人台帳] WHERE [個人番号] = 3000000001;")
+        Run("INSERT INTO [選挙人台帳] ([個人番号],[名簿区分],[執行日],[投票区コード],[簿冊番号],[頁番号],[行番号],[性別],[カナ氏名],[漢字氏名],[生年月日]) " &
+            "VALUES (3000000001,'0','2027-04-25','001',90,1,4,1,'ｼｮﾒｲ ﾃｽﾄ4','署名 試験4',19800101);")
+        AddSign(3000000001, 1, 5, 21, 0)
+        Using frm = Open(4)
+            Dim entry = frm.DGVSign.Rows(1)
+            entry.Cells("colBook").Value = "5"
+            entry.Cells("colLine").Value = "22"
+            entry.Cells("colCompare").Value = "1"
+            Answering(DialogResult.OK, Sub() frm.BtnAccept.PerformClick())
+            Assert.Equal({"1:21", "2:22"}, Lines(3000000001))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ARepeatedSearchOfAVoterWithNoRowsKeepsTheEntryRow()
+        Reset()
+        Using frm = Open(2)
+            ' 再検索の印（F8 の登録の後と同じ）が立ったまま、署名簿の行のない選挙人を検索します。
+            GetType(署名簿_Basis).GetField("IsSearchAgain", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, True)
+            frm.TxtLineNum.Text = "1"
+            Answering(DialogResult.OK, Sub() frm.BtnSearch.PerformClick())
+            Assert.Equal("署名 試験1", frm.TxtNameKanji.Text)
+            Assert.Equal(1, frm.DGVSign.Rows.Count)
         End Using
     End Sub
 
