@@ -474,6 +474,7 @@ Public Class 署名簿_補正登録
                         Exit For
                     End If
                 Next
+                If Not canUpdate Then Exit For
             Next
 
         Catch ex As MessageDialogErrorException
@@ -536,6 +537,7 @@ Public Class 署名簿_補正登録
         Dim sSql As String = "SELECT CodeI,CodeS FROM 照合マスタ WHERE CodeI > 0 ORDER BY CodeI"
         Dim dt As DataTable = Nothing
         dt = getTableData(sSql, "照合情報取得中にエラーが発生しました。")
+        If dt Is Nothing Then Return
 
         For i = 0 To dt.Rows.Count - 1
             CmbCheck.Items.Add(New CodeItemString("" & GetString(dt.Rows(i)("CodeS")) & "", "" & GetString(dt.Rows(i)("CodeI")) & ""))
@@ -821,6 +823,7 @@ Public Class 署名簿_補正登録
         Dim canSet As Boolean = False
 
         dt = getTableData(strSql, "個人番号取得中にエラーが発生しました。")
+        If dt Is Nothing Then Return False
 
         ' An aggregate without GROUP BY yields one row, so canSet becomes True whenever the query
         ' runs.
@@ -841,6 +844,7 @@ Public Class 署名簿_補正登録
             strSql &= " AND 頁番号 = 999"
         End If
         dt = getTableData(strSql, "行番号取得中にエラーが発生しました。")
+        If dt Is Nothing Then Return False
 
         If dt.Rows.Count > 0 Then
             If IsDBNull(dt.Rows(0)("行番号生成")) Then
@@ -872,7 +876,7 @@ Public Class 署名簿_補正登録
         'データの取得
         dt = getTableData(strSql, "執行日取得中にエラーが発生しました。")
 
-        If dt.Rows.Count > 0 Then
+        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
             '執行日の取得
             mExecuteDay = GetDate(dt.Rows(0)("執行日"))
             canSet = True
