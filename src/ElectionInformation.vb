@@ -269,14 +269,14 @@ Public Class ElectionInformation
   ''' <param name="isUseWorkKind">構造体配列要素比較時選挙区分を使用する場合Trueを指定</param>
   ''' <returns>処理成功時格納データの複製配列／失敗時要素０配列</returns>
   Public Function GetElectionDataArray(ByRef isUseWorkKind As Boolean) As ElectionData()
-    If isUseWorkKind = True Then
+    If isUseWorkKind = False Then
       Return GetElectionDataArray()
     End If
 
     Dim resultDatas As ElectionData() = GetElectionDataArray()
-    ' Array.Sort uses the elements' own comparison, so with False the order comes from
-    ' ElectionData. With True the load order is kept: execute day, then ID, then kind.
-    Call Array.Sort(resultDatas)
+    ' With False the load order is kept: execute day, then ID, then kind. With True the elements
+    ' are compared by election work kind first, then by their own order (execute day, then ID).
+    Call Array.Sort(resultDatas, Function(a, b) If(a.WorkKindCode = b.WorkKindCode, a.CompareTo(b), a.WorkKindCode.CompareTo(b.WorkKindCode)))
     Return resultDatas
   End Function
   ''' <summary>
