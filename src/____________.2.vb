@@ -154,6 +154,7 @@ Partial Public Class 上流連携_当日用分割処理
                         "作成処理中にエラーが発生しました。", _
                         ex _
                         )
+                releaseExport(RowsSetSelectCmd, RowsSetCmdBldr, "選挙人異動情報")
                 Return False
             End Try
 
@@ -292,6 +293,7 @@ Partial Public Class 上流連携_当日用分割処理
                         "作成処理中にエラーが発生しました。", _
                         ex _
                         )
+                releaseExport(RowsSetSelectCmd, RowsSetCmdBldr, "入場券返送情報")
                 Return False
             End Try
 

@@ -55,11 +55,11 @@ Partial Public Class 上流連携_当日用分割処理
         End Try
 
 
+        Dim objOleDbCommand_B As OleDb.OleDbCommand
+        Dim mdbCmdBuilder As OleDb.OleDbCommandBuilder
         Try
 
-            Dim objOleDbCommand_B As OleDb.OleDbCommand
             Dim sql As String
-            Dim mdbCmdBuilder As OleDb.OleDbCommandBuilder
 
             ' The builder creates the INSERT command for Update from the SELECT set on the adapter
             ' below, so the local table needs a primary key or unique column for it to work.
@@ -193,6 +193,7 @@ Partial Public Class 上流連携_当日用分割処理
         Catch ex As Exception
 
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", ex)
+            releaseExport(objOleDbCommand_B, mdbCmdBuilder, "選挙情報")
             Return False
 
         End Try

@@ -112,6 +112,7 @@ Partial Public Class 上流連携_当日用分割処理
 
         Catch ex As Exception
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", ex)
+            releaseExport(mdbSelectCmd, l_odbCmdBuilder, "投票者数情報")
             Return False
         End Try
 
@@ -264,6 +265,7 @@ Partial Public Class 上流連携_当日用分割処理
 
         Catch ex As Exception
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", ex)
+            releaseExport(mdbSelectCmd, l_odbCmdBuilder, "投票録情報")
             Return False
         End Try
 

@@ -42,9 +42,9 @@ Partial Public Class 上流連携_当日用分割処理
             Return False
         End Try
 
+        Dim cbuilder As OleDbCommandBuilder
+        Dim oleCommand As OleDbCommand
         Try
-            Dim cbuilder As OleDbCommandBuilder
-            Dim oleCommand As OleDbCommand
             ' The command builder derives the INSERT from the SelectCommand set below, so it must
             ' be attached before Update runs.
             cbuilder = New OleDbCommandBuilder(mdbAdapter)
@@ -136,6 +136,7 @@ Partial Public Class 上流連携_当日用分割処理
 
         Catch ex As Exception
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", ex)
+            releaseExport(oleCommand, cbuilder, "投票立会人情報")
             Return False
         End Try
 
@@ -174,9 +175,9 @@ Partial Public Class 上流連携_当日用分割処理
             Return False
         End Try
 
+        Dim cbuilder As OleDbCommandBuilder
+        Dim oleCommand As OleDbCommand
         Try
-            Dim cbuilder As OleDbCommandBuilder
-            Dim oleCommand As OleDbCommand
             cbuilder = New OleDbCommandBuilder(mdbAdapter)
             '一括更新処理。データセットのデータを出力用テーブルに書き込む
             strMdbPath = "SELECT * FROM 投票録集計情報;"
@@ -232,6 +233,7 @@ Partial Public Class 上流連携_当日用分割処理
 
         Catch ex As Exception
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", ex)
+            releaseExport(oleCommand, cbuilder, "投票録集計情報")
             Return False
         End Try
 

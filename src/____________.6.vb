@@ -445,13 +445,14 @@ Partial Public Class 上流連携_当日用分割処理
             ' this call and is reused with a new builder the next time.
             mdbCmdBuild.Dispose()
             ' Clearing the cached table keeps the next Fill into 投票情報 from adding to rows left
-            ' from this run. It runs only when everything above succeeded.
+            ' from this run. On a failure the Catch below does the same through releaseExport.
             mdbDataSet.Tables("投票情報").Clear()
 
         Catch exc As Exception
             ' No transaction is opened here. If Update fails partway, the rows it already inserted
             ' stay in the export database when False is returned.
             Me.ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", exc)
+            releaseExport(mdbCmd, mdbCmdBuild, "投票情報")
             Return False
         End Try
 

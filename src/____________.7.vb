@@ -46,17 +46,19 @@ Partial Public Class 上流連携_当日用分割処理
             Return False
         End Try
 
+        Dim builder As OleDbCommandBuilder = Nothing
+        Dim cmd As OleDbCommand = Nothing
         Try
 
             ''↓今回はDBが空っぽ前提なので、全件追加実行
-            Dim builder As OleDbCommandBuilder = New OleDbCommandBuilder(mdbAdapter)
+            builder = New OleDbCommandBuilder(mdbAdapter)
 
             ' SelectCommand プロパティを設定する。(必須)
             wSelect = "SELECT * FROM ユーザー情報;"
 
             ' The select runs on the local connection, so the dataset takes its columns from the
             ' local table. Every column name set in the loop below must exist there.
-            Dim cmd As OleDbCommand = New OleDbCommand(wSelect, mdbDatabase.mConnection)
+            cmd = New OleDbCommand(wSelect, mdbDatabase.mConnection)
 
             mdbAdapter.SelectCommand = cmd
 
@@ -191,6 +193,7 @@ Partial Public Class 上流連携_当日用分割処理
 
         Catch Ex As Exception
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", Ex)
+            releaseExport(cmd, builder, "ユーザー情報")
             Return False
         End Try
 
@@ -241,6 +244,8 @@ Partial Public Class 上流連携_当日用分割処理
         Catch Ex As Exception
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", Ex)
             Return False
+        Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
         End Try
 
         Return True
@@ -286,15 +291,17 @@ Partial Public Class 上流連携_当日用分割処理
             Return False
         End Try
 
+        Dim builder As OleDbCommandBuilder = Nothing
+        Dim cmd As OleDbCommand = Nothing
         Try
 
             ''↓今回はDBが空っぽ前提なので、全件追加実行
-            Dim builder As OleDbCommandBuilder = New OleDbCommandBuilder(mdbAdapter)
+            builder = New OleDbCommandBuilder(mdbAdapter)
 
             ' SelectCommand プロパティを設定する。(必須)
             wSelect = "SELECT * FROM 汎用マスタ;"
 
-            Dim cmd As OleDbCommand = New OleDbCommand(wSelect, mdbDatabase.mConnection)
+            cmd = New OleDbCommand(wSelect, mdbDatabase.mConnection)
 
             mdbAdapter.SelectCommand = cmd
 
@@ -416,6 +423,7 @@ Partial Public Class 上流連携_当日用分割処理
 
         Catch Ex As Exception
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", Ex)
+            releaseExport(cmd, builder, "汎用マスタ")
             Return False
         End Try
 

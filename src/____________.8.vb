@@ -34,13 +34,15 @@ Partial Public Class 上流連携_当日用分割処理
 
         '' DBに未接続の状態
         '' AccessのMDBデータベースに接続していることとして、動作
+        Dim cb As System.Data.OleDb.OleDbCommandBuilder = Nothing
+        Dim cmd As OleDbCommand = Nothing
         Try
             ' The builder makes the INSERT command from the adapter's SelectCommand when Update
             ' runs, so it must stay alive until after Update.
-            Dim cb As New System.Data.OleDb.OleDbCommandBuilder(mdbAdapter)
+            cb = New System.Data.OleDb.OleDbCommandBuilder(mdbAdapter)
 
             Dim strSelectSQL As String = "SELECT * FROM メッセージマスタ;"
-            Dim cmd As New OleDbCommand(strSelectSQL, mdbDatabase.mConnection)
+            cmd = New OleDbCommand(strSelectSQL, mdbDatabase.mConnection)
             mdbAdapter.SelectCommand = cmd
 
             ' テーブルからレコード情報の読み込み
@@ -150,6 +152,7 @@ Partial Public Class 上流連携_当日用分割処理
 
         Catch ex As Exception
             ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", ex)
+            releaseExport(cmd, cb, "メッセージマスタ")
             Return False
         End Try
 

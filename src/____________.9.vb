@@ -36,13 +36,15 @@ Partial Public Class 上流連携_当日用分割処理
 
     ' The builder must be attached before Update runs. It builds the INSERT from the SelectCommand
     ' set below, so the local table's columns decide what is written.
+    Dim cb As System.Data.OleDb.OleDbCommandBuilder = Nothing
+    Dim command As System.Data.OleDb.OleDbCommand = Nothing
     Try
 
       'OleDbCommandBuilder取得
-      Dim cb As New System.Data.OleDb.OleDbCommandBuilder(Me.mdbAdapter)
+      cb = New System.Data.OleDb.OleDbCommandBuilder(Me.mdbAdapter)
 
       'OleDbCommand取得
-      Dim command As New System.Data.OleDb.OleDbCommand(sql_SelectMDB, mdbDatabase.mConnection)
+      command = New System.Data.OleDb.OleDbCommand(sql_SelectMDB, mdbDatabase.mConnection)
 
       'SelectCommand取得
       Me.mdbAdapter.SelectCommand = command
@@ -142,6 +144,7 @@ Partial Public Class 上流連携_当日用分割処理
     Catch ex As Exception
       ' Any failure during the copy shows one generic message and returns False.
       ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", ex)
+      releaseExport(command, cb, "KEN_add")
       Return False
     End Try
 
@@ -176,13 +179,15 @@ Partial Public Class 上流連携_当日用分割処理
     'SELECT文のSQL文を設定する
     sql_SelectMDB = "SELECT * FROM KEN_add2;"
 
+    Dim cb As System.Data.OleDb.OleDbCommandBuilder = Nothing
+    Dim command As System.Data.OleDb.OleDbCommand = Nothing
     Try
 
       'OleDbCommandBuilder取得
-      Dim cb As New System.Data.OleDb.OleDbCommandBuilder(Me.mdbAdapter)
+      cb = New System.Data.OleDb.OleDbCommandBuilder(Me.mdbAdapter)
 
       'OleDbCommand取得
-      Dim command As New System.Data.OleDb.OleDbCommand(sql_SelectMDB, mdbDatabase.mConnection)
+      command = New System.Data.OleDb.OleDbCommand(sql_SelectMDB, mdbDatabase.mConnection)
 
       'SelectCommand取得
       Me.mdbAdapter.SelectCommand = command
@@ -253,6 +258,7 @@ Partial Public Class 上流連携_当日用分割処理
 
     Catch ex As Exception
       ShowErrorBox(AppGlobal.User, "作成処理中にエラーが発生しました。", ex)
+      releaseExport(command, cb, "KEN_add2")
       Return False
     End Try
 

@@ -73,6 +73,16 @@ Partial Public Class 上流連携_当日用分割処理
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' 書き出しに失敗した時の片付け：コマンドとコマンドビルダーを破棄し（ビルダーは共有の mdbAdapter から外れます）、
+    ''' 共有の DataSet に残った表の行（追加した行も）を消して、次の書き出しで二重に追加されないようにします。
+    ''' </summary>
+    Private Sub releaseExport(ByVal cmd As IDisposable, ByVal builder As IDisposable, ByVal strTable As String)
+        If cmd IsNot Nothing Then cmd.Dispose()
+        If builder IsNot Nothing Then builder.Dispose()
+        If mdbDataSet.Tables.Contains(strTable) Then mdbDataSet.Tables(strTable).Clear()
+    End Sub
+
     ''' <summary>チェックしたテーブルを、出力先ファイルへ執行日の分だけ書き出します。</summary>
     Private Sub OutputDBButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OutputDBButton.Click
         If ExecuteDateCombobox.SelectedItem Is Nothing Then Return
