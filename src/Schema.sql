@@ -9,7 +9,7 @@
 -- Core: log-in, menu restrictions, elections, settings, messages
 -- ============================================================================================
 
--- Users (Login; ____________.7.vb). 担当者コード … 役職名 may be NULL.
+-- Users (Login; PollingDayExport.UserGroupMaster.vb). 担当者コード … 役職名 may be NULL.
 CREATE TABLE [ユーザー情報] (
   [ID]          VARCHAR(50)  NOT NULL,
   [パスワード]  VARCHAR(100) NULL,
@@ -36,7 +36,7 @@ CREATE TABLE [グループ情報] (
   PRIMARY KEY ([グループ], [制限種別], [メニュー番号])
 );
 
--- Elections (ElectionInformation.GetData; ____________.3.vb).
+-- Elections (ElectionInformation.GetData; PollingDayExport.Election.vb).
 CREATE TABLE [選挙情報] (
   [ID]             INT          NOT NULL,
   [選挙種別]       INT          NULL,
@@ -117,7 +117,7 @@ CREATE TABLE [SENCOM] (
   [c_ad2]  VARCHAR(500) NULL
 );
 
--- Message texts (MessageDialog.vb; columns as ____________.8.vb copies them). ID = MessageID.
+-- Message texts (MessageDialog.vb; columns as PollingDayExport.MessageMaster.vb copies them). ID = MessageID.
 -- In [メッセージ] '↓' is a line break and {0}, {1} … take the arguments.
 CREATE TABLE [メッセージマスタ] (
   [ID]                 INT           NOT NULL,
@@ -283,7 +283,7 @@ CREATE TABLE [署名簿情報] (
 );
 
 -- ---------------------------------------------------------------------------------------------
--- Polling-day export (上流連携_当日用分割処理; ____________.2.vb … .9.vb): the source tables its exports
+-- Polling-day export (上流連携_当日用分割処理; PollingDayExport.*.vb): the source tables its exports
 -- read that no section above creates. Columns as the exports copy them; NULL where they have a NULL branch.
 CREATE TABLE [入場券返送情報] (
   [個人番号] BIGINT NOT NULL,
