@@ -109,8 +109,7 @@ Public Class ElectionInformation
   ''' 選挙名情報構造体配列要素に対する処理結果は現在の構造体配列要素に反映はされません。
   ''' </remarks>
   Public Function GetElectionArray() As CodeItemInteger()
-    Dim bolTopEmpty As Boolean = False
-    Return GetElectionArray(bolTopEmpty)
+    Return GetElectionArray(False)
   End Function
   ''' <summary>
   ''' 選挙名情報構造体配列の取得
@@ -122,7 +121,7 @@ Public Class ElectionInformation
   ''' 選挙名情報構造体配列要素に対する処理結果は現在の構造体配列要素に反映はされません。
   ''' </remarks>
   Public Function GetElectionArray(ByRef bolTopEmpty As Boolean) As CodeItemInteger()
-    Dim elmResultCodeString() As CodeItemInteger
+    Dim elmResult() As CodeItemInteger
 
     Dim i As Integer = 0
     Dim c As Integer = 0
@@ -131,31 +130,31 @@ Public Class ElectionInformation
       If bolTopEmpty = True Then
         ' With the blank top item the result is one longer and the elections are shifted by one,
         ' e.g. 3 elections give 4 items with index 0 blank.
-        ReDim elmResultCodeString(0 To mElection.Count)
-        elmResultCodeString(0) = New CodeItemInteger
+        ReDim elmResult(0 To mElection.Count)
+        elmResult(0) = New CodeItemInteger
         c += 1
       Else
-        ReDim elmResultCodeString(0 To mElection.Count - 1)
+        ReDim elmResult(0 To mElection.Count - 1)
       End If
     Else
       If bolTopEmpty = True Then
-        ReDim elmResultCodeString(0 To 0)
-        elmResultCodeString(0) = New CodeItemInteger
+        ReDim elmResult(0 To 0)
+        elmResult(0) = New CodeItemInteger
         c += 1
       Else
         ' With no elections and no blank top item the result is a zero-length array, never
         ' Nothing.
-        ReDim elmResultCodeString(0 To -1)
+        ReDim elmResult(0 To -1)
       End If
     End If
 
     For i = 0 To mElection.Count - 1 Step 1
       With mElection(i)
-        elmResultCodeString(i + c) = New CodeItemInteger(.Name, .ID)
+        elmResult(i + c) = New CodeItemInteger(.Name, .ID)
       End With
     Next
 
-    Return elmResultCodeString
+    Return elmResult
   End Function
   ''' <summary>
   ''' 選挙種別情報構造体配列の取得
@@ -294,7 +293,7 @@ Public Class ElectionInformation
   ''' <param name="intListKind">名簿区分</param>
   ''' <returns>処理成功時格納データの複製配列／失敗時要素０配列</returns>
   Public Function GetElectionDataArray(ByRef datExecute As Date, ByRef intListKind As ElectionListKind) As ElectionData()
-    Dim datDayPass As Date = datExecute.Date
+    Dim datExecuteDate As Date = datExecute.Date
     Dim intIndexTargets As New List(Of Integer)
 
     For i As Integer = 0 To mElection.Count - 1 Step 1
@@ -302,7 +301,7 @@ Public Class ElectionInformation
       ' Date.MinValue means no date filter. Only the argument's time of day is dropped;
       ' ExecuteDay is compared as stored.
       If datExecute <> Date.MinValue Then
-        bolIsTarget = (mElection(i).ExecuteDay = datDayPass)
+        bolIsTarget = (mElection(i).ExecuteDay = datExecuteDate)
       End If
 
       If bolIsTarget = True Then
@@ -403,17 +402,17 @@ Public Class ElectionInformation
 
     Try
       'データテーブル取得
-      Dim sqlCommand As String = "SELECT * FROM [選挙情報] ORDER BY [執行日]ASC,[ID]ASC,[選挙種別]ASC;"
-      tblElections = dbOperate.GetDataTable(sqlCommand)
+      Dim strSql As String = "SELECT * FROM [選挙情報] ORDER BY [執行日]ASC,[ID]ASC,[選挙種別]ASC;"
+      tblElections = dbOperate.GetDataTable(strSql)
 
-      sqlCommand = "SELECT [c_key]AS[選挙種別],[c_wk]AS[選挙区分],[c_swk]AS[名簿区分],[c_data]AS[既定正式名],[c_seki]AS[既定一般名],[c_ad]AS[既定短縮名] FROM [選挙種別マスタ] ORDER BY [c_key]ASC;"
-      tblMasterKindList = dbOperate.GetDataTable(sqlCommand)
+      strSql = "SELECT [c_key]AS[選挙種別],[c_wk]AS[選挙区分],[c_swk]AS[名簿区分],[c_data]AS[既定正式名],[c_seki]AS[既定一般名],[c_ad]AS[既定短縮名] FROM [選挙種別マスタ] ORDER BY [c_key]ASC;"
+      tblMasterKindList = dbOperate.GetDataTable(strSql)
 
-      sqlCommand = "SELECT [c_key]AS[選挙区分],[c_data]AS[選挙区分名] FROM [選挙区分マスタ] ORDER BY [c_key]ASC;"
-      tblMasterWorkKind = dbOperate.GetDataTable(sqlCommand)
+      strSql = "SELECT [c_key]AS[選挙区分],[c_data]AS[選挙区分名] FROM [選挙区分マスタ] ORDER BY [c_key]ASC;"
+      tblMasterWorkKind = dbOperate.GetDataTable(strSql)
 
-      sqlCommand = "SELECT [c_key]AS[名簿区分],[c_data]AS[名簿区分名] FROM [名簿区分マスタ] ORDER BY [c_key]ASC;"
-      tblMasterListKind = dbOperate.GetDataTable(sqlCommand)
+      strSql = "SELECT [c_key]AS[名簿区分],[c_data]AS[名簿区分名] FROM [名簿区分マスタ] ORDER BY [c_key]ASC;"
+      tblMasterListKind = dbOperate.GetDataTable(strSql)
 
       'テーブル内容の構造体コピー
       For i As Integer = 0 To tblElections.Rows.Count - 1 Step 1
@@ -635,7 +634,7 @@ Public Class ElectionInformation
   ''' データテーブル値の日付変換
   ''' </summary>
   ''' <param name="objValue">変換対象値</param>
-  Private Shadows Function getDate(ByRef objValue As Object) As Date
+  Private Function getDate(ByRef objValue As Object) As Date
     ' Date.MinValue stands for no date here and in the date filter, so a null or unconvertible
     ' date never matches a real execute day.
     If IsDBNull(objValue) Then
@@ -656,7 +655,7 @@ Public Class ElectionInformation
   ''' </summary>
   ''' <param name="objValue">変換対象値</param>
   ''' <returns>処理成功時変換値／失敗時-2147483648</returns>
-  Private Shadows Function getInteger(ByRef objValue As Object) As Integer
+  Private Function getInteger(ByRef objValue As Object) As Integer
     If IsDBNull(objValue) Then
       Return intMisMatch
     End If
@@ -682,7 +681,7 @@ Public Class ElectionInformation
   ''' </summary>
   ''' <param name="objValue">変換対象値</param>
   ''' <returns>処理成功時変換値／失敗時空文字列</returns>
-  Private Shadows Function getString(ByRef objValue As Object) As String
+  Private Function getString(ByRef objValue As Object) As String
     If IsDBNull(objValue) Then
       Return String.Empty
     End If

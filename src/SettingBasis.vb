@@ -62,7 +62,7 @@ Public Class SettingBasis
         ' literals get the N prefix.
         Me.mDbKind = dbOperate.Kind
         Dim objException As MessageDialogErrorException = Nothing
-        Dim dbExportTransactions() As DbTransaction = Nothing
+        Dim dbTransactions() As DbTransaction = Nothing
         Dim dbCommand() As DbCommand = Nothing
         ' If either table is Nothing, every entry of lstCall is cast as SetPropatyCall, otherwise
         ' as UpdateTableCall. A delegate of the other type fails the cast, and that error comes
@@ -70,40 +70,40 @@ Public Class SettingBasis
         Dim isSetPropaty As Boolean = datUpdate Is Nothing Or datBefore Is Nothing
         Try
             Dim tryCount As Integer = 0
-            Dim blnUndoCheck As Boolean = False
+            Dim blnSucceeded As Boolean = False
             ' The loop ends only when every call returns True or an exception escapes, so lstCall
             ' needs at least one entry. A call returns False without throwing only when ExecuteSql
             ' asks for a retry, and that happens only while tryCount is below 3, so there are at
             ' most four attempts.
-            While blnUndoCheck = False
+            While blnSucceeded = False
 
                 '接続（トランザクション）
                 dbOperate.OpenConnection(False)
-                dbExportTransactions = dbOperate.GetDataTransaction(IsolationLevel.Serializable)
+                dbTransactions = dbOperate.GetDataTransaction(IsolationLevel.Serializable)
                 dbCommand = dbOperate.GetDataCommand
-                For ii As Integer = 0 To dbExportTransactions.Length - 1
+                For ii As Integer = 0 To dbTransactions.Length - 1
                     ' Each command is bound to the transaction at the same index, so
                     ' GetDataCommand must return at least as many commands as there are
                     ' transactions.
-                    dbCommand(ii).Transaction = dbExportTransactions(ii)
+                    dbCommand(ii).Transaction = dbTransactions(ii)
                 Next ii
 
                 '更新処理
                 For ii As Integer = 0 To lstCall.Count - 1
                     If isSetPropaty Then
-                        blnUndoCheck = DirectCast(lstCall.Item(ii), SetPropatyCall).Invoke(strComputerName, dbCommand, tryCount)
+                        blnSucceeded = DirectCast(lstCall.Item(ii), SetPropatyCall).Invoke(strComputerName, dbCommand, tryCount)
                     Else
-                        blnUndoCheck = DirectCast(lstCall.Item(ii), UpdateTableCall).Invoke(dbCommand, tryCount, datUpdate, datBefore)
+                        blnSucceeded = DirectCast(lstCall.Item(ii), UpdateTableCall).Invoke(dbCommand, tryCount, datUpdate, datBefore)
                     End If
-                    If Not blnUndoCheck Then
+                    If Not blnSucceeded Then
                         Exit For
                     End If
                 Next ii
 
-                If Not blnUndoCheck Then
+                If Not blnSucceeded Then
                     'ロールバック処理
-                    For ii As Integer = 0 To dbExportTransactions.Length - 1
-                        dbExportTransactions(ii).Rollback()
+                    For ii As Integer = 0 To dbTransactions.Length - 1
+                        dbTransactions(ii).Rollback()
                     Next ii
 
                     '切断（トランザクション）
@@ -115,11 +115,11 @@ Public Class SettingBasis
                         dbCommand(ii) = Nothing
                     Next ii
                     dbCommand = Nothing
-                    For ii As Integer = 0 To dbExportTransactions.Length - 1
-                        dbExportTransactions(ii).Dispose()
-                        dbExportTransactions(ii) = Nothing
+                    For ii As Integer = 0 To dbTransactions.Length - 1
+                        dbTransactions(ii).Dispose()
+                        dbTransactions(ii) = Nothing
                     Next ii
-                    dbExportTransactions = Nothing
+                    dbTransactions = Nothing
 
                     ' Each retry starts again with a new connection and new transactions. The pass
                     ' count goes to the callees so they can decide when to stop asking for another
@@ -128,10 +128,10 @@ Public Class SettingBasis
                     System.Threading.Thread.Sleep(500)
                 End If
             End While
-        Catch expOle As ExceptionDbUpdate
+        Catch expUpd As ExceptionDbUpdate
             ' An ExceptionDbUpdate keeps the SQL text it was raised with, so it is returned
             ' unchanged; other exceptions are wrapped.
-            objException = expOle
+            objException = expUpd
         Catch exp As Exception
             objException = New ExceptionDbUpdate(exp.Message, exp)
         End Try
@@ -140,12 +140,12 @@ Public Class SettingBasis
             ' Transactions are committed only when nothing failed; otherwise all are rolled back.
             ' If one Commit or Rollback throws, the loop stops there, the remaining transactions
             ' are left for Dispose, and the error is replaced by ExceptionDbConnect.
-            If Not dbExportTransactions Is Nothing Then
-                For ii As Integer = 0 To dbExportTransactions.Length - 1
+            If Not dbTransactions Is Nothing Then
+                For ii As Integer = 0 To dbTransactions.Length - 1
                     If objException Is Nothing Then
-                        dbExportTransactions(ii).Commit()
+                        dbTransactions(ii).Commit()
                     Else
-                        dbExportTransactions(ii).Rollback()
+                        dbTransactions(ii).Rollback()
                     End If
                 Next ii
             End If
@@ -166,12 +166,12 @@ Public Class SettingBasis
             Next ii
             dbCommand = Nothing
         End If
-        If Not dbExportTransactions Is Nothing Then
-            For ii As Integer = 0 To dbExportTransactions.Length - 1
-                dbExportTransactions(ii).Dispose()
-                dbExportTransactions(ii) = Nothing
+        If Not dbTransactions Is Nothing Then
+            For ii As Integer = 0 To dbTransactions.Length - 1
+                dbTransactions(ii).Dispose()
+                dbTransactions(ii) = Nothing
             Next ii
-            dbExportTransactions = Nothing
+            dbTransactions = Nothing
         End If
         Return objException
     End Function
@@ -249,7 +249,7 @@ Public Class SettingBasis
         '機能説明  : 
         '備考      : 
         '******************************************************************************
-        Dim blnUndoCheck As Boolean = True
+        Dim blnSucceeded As Boolean = True
         Dim expDb As ExceptionDbUpdate = Nothing
 
         Dim strSql As String = String.Empty
@@ -279,14 +279,14 @@ Public Class SettingBasis
                 ' INSERT fallback was possible, a row count of zero is reported as a change by
                 ' another user. Any False here is always followed by a thrown exception.
                 If Not strSql.Equals(strDelete) And rowCount <> 1 Then
-                    blnUndoCheck = False
+                    blnSucceeded = False
                     blnCheckRowCount = String.IsNullOrEmpty(strUpdate) Or String.IsNullOrEmpty(strInsert)
                 End If
                 If strSql.Equals(strDelete) And rowCount = 0 Then
-                    blnUndoCheck = False
+                    blnSucceeded = False
                     blnCheckRowCount = True
                 End If
-                If Not blnUndoCheck Then
+                If Not blnSucceeded Then
                     If blnCheckRowCount Then
                         expDb = New ExceptionDbUpdate("更新しようとしている設定が他のユーザーにより変更されている可能性があります。↓" & My.Resources.Title & "の再起動を行って状態を確認してください。", Nothing, strSql)
                     Else
@@ -303,31 +303,31 @@ Public Class SettingBasis
             Select Case expOle.Errors(0).NativeError
                 Case -544083682, -67306500
                     If intRetryCount < 3 Then
-                        blnUndoCheck = False
+                        blnSucceeded = False
                     Else
                         expDb = New ExceptionDbUpdate("他の端末がデータにアクセス中です。↓しばらく待ってから再度実行してください。", expOle, strSql)
-                        blnUndoCheck = False
+                        blnSucceeded = False
                     End If
                 Case -105121349
                     expDb = New ExceptionDbUpdate("更新しようとしている設定が変更されている可能性があります。↓" & My.Resources.Title & "の再起動を行って状態を確認してください。", expOle, strSql)
-                    blnUndoCheck = False
+                    blnSucceeded = False
                 Case Else
                     expDb = New ExceptionDbUpdate(expOle.Message, expOle, strSql)
-                    blnUndoCheck = False
+                    blnSucceeded = False
             End Select
         Catch expMsg As MessageDialogErrorException
             expDb = New ExceptionDbUpdate(expMsg.Message, expMsg, strSql)
-            blnUndoCheck = False
+            blnSucceeded = False
         Catch exp As Exception
             expDb = New ExceptionDbUpdate(exp.Message, exp, strSql)
-            blnUndoCheck = False
+            blnSucceeded = False
         End Try
         ' Apart from the retry case, every failure is thrown, so callers see False only as a
         ' request to retry.
         If Not expDb Is Nothing Then
             Throw expDb
         End If
-        Return blnUndoCheck
+        Return blnSucceeded
     End Function
 
     Protected Function GetColor(ByRef objValue As Object) As Drawing.Color
@@ -491,15 +491,11 @@ Public Class SettingBasis
         '******************************************************************************
         If strWord Is Nothing Then
             'NULLの場合は文字列NULLを設定
-            strWord = "NULL"
-            Return strWord
+            Return "NULL"
         Else
             ' Single quotes are doubled, so O'Neil becomes 'O''Neil'. An empty string gives '' and
             ' not NULL; only Nothing gives the unquoted NULL.
-            Dim intIndex As Integer = strWord.IndexOf("'"c)
-            If intIndex >= 0 Then
-                strWord = strWord.Replace("'", "''")
-            End If
+            strWord = strWord.Replace("'", "''")
             Return "'" & strWord & "'"
         End If
     End Function
@@ -606,7 +602,7 @@ Public Class SettingBasis
         '          : そのデータをインサートします。
         '備考      : 
         '******************************************************************************
-        Dim blnUndoCheck As Boolean = True
+        Dim blnSucceeded As Boolean = True
         Dim expDb As ExceptionDbUpdate = Nothing
 
         Try
@@ -645,7 +641,7 @@ Public Class SettingBasis
                 If selectList.Length > 0 Then
                     'データ更新
                     strSearch &= " AND UpdateUser=" & GetSqlStringValue(GetString(selectList(0)("UpdateUser")))
-                    blnUndoCheck = ExecuteSql(dbCommand, _
+                    blnSucceeded = ExecuteSql(dbCommand, _
                                               intRetryCount, _
                                               GetSqlTextForUpdateG(strFields, _
                                                                    strValues, _
@@ -654,20 +650,20 @@ Public Class SettingBasis
                                               Nothing)
                 Else
                     '新規作成
-                    blnUndoCheck = ExecuteSql(dbCommand, _
+                    blnSucceeded = ExecuteSql(dbCommand, _
                                               intRetryCount, _
                                               Nothing, _
                                               GetSqlTextForInsertG(strFields, _
                                                                      strValues), _
                                               Nothing)
                 End If
-                If Not blnUndoCheck Then
+                If Not blnSucceeded Then
                     Exit For
                 End If
             Next ii
 
             '更新に失敗した場合処理終了
-            If Not blnUndoCheck Then Exit Try
+            If Not blnSucceeded Then Exit Try
 
             '更新前に存在したデータが更新後に無いものは削除
             For ii As Integer = 0 To datBefore.Rows.Count - 1
@@ -677,26 +673,26 @@ Public Class SettingBasis
                     ' someone else meanwhile is not deleted, and the statement fails on a zero row
                     ' count.
                     strSearch &= " AND UpdateUser=" & GetSqlStringValue(GetString(datBefore.Rows(ii)("UpdateUser")))
-                    blnUndoCheck = ExecuteSql(dbCommand, _
+                    blnSucceeded = ExecuteSql(dbCommand, _
                                               intRetryCount, _
                                               Nothing, _
                                               Nothing, _
                                               GetSqlTextForDelete("汎用マスタ", strSearch))
                 End If
-                If Not blnUndoCheck Then
+                If Not blnSucceeded Then
                     Exit For
                 End If
             Next ii
         Catch expUpd As ExceptionDbUpdate
             expDb = expUpd
-        Catch expOle As Exception
-            expDb = New ExceptionDbUpdate(expOle.Message, expOle)
+        Catch exp As Exception
+            expDb = New ExceptionDbUpdate(exp.Message, exp)
         End Try
         If Not expDb Is Nothing Then
-            blnUndoCheck = False
+            blnSucceeded = False
             Throw expDb
         End If
-        Return blnUndoCheck
+        Return blnSucceeded
     End Function
 
     Protected Function UpdateTableS(ByRef dbCommand() As DbCommand _
@@ -714,7 +710,7 @@ Public Class SettingBasis
         '          : そのデータをインサートします。
         '備考      : 
         '******************************************************************************
-        Dim blnUndoCheck As Boolean = True
+        Dim blnSucceeded As Boolean = True
         Dim expDb As ExceptionDbUpdate = Nothing
 
         Try
@@ -738,7 +734,7 @@ Public Class SettingBasis
                 ' passed as Nothing.
                 If datBefore.Select(strSearch).Length > 0 Then
                     'データ更新
-                    blnUndoCheck = ExecuteSql(dbCommand, _
+                    blnSucceeded = ExecuteSql(dbCommand, _
                                               intRetryCount, _
                                               GetSqlTextForUpdateS(strFields, _
                                                              strValues, _
@@ -746,45 +742,45 @@ Public Class SettingBasis
                                               Nothing, Nothing)
                 Else
                     '新規作成
-                    blnUndoCheck = ExecuteSql(dbCommand, _
+                    blnSucceeded = ExecuteSql(dbCommand, _
                                               intRetryCount, _
                                               Nothing, _
                                               GetSqlTextForInsertS(strFields, _
                                                                strValues), _
                                               Nothing)
                 End If
-                If Not blnUndoCheck Then
+                If Not blnSucceeded Then
                     Exit For
                 End If
             Next ii
 
             '更新に失敗した場合処理終了
-            If Not blnUndoCheck Then Exit Try
+            If Not blnSucceeded Then Exit Try
 
             '更新前に存在したデータが更新後に無いものは削除
             For ii As Integer = 0 To datBefore.Rows.Count - 1
                 Dim strSearch As String = getSqlWhereFromDataRow({"c_id", "c_key", "c_skey"}, datBefore.Rows(ii))
                 If datUpdate.Select(strSearch).Length < 1 Then
-                    blnUndoCheck = ExecuteSql(dbCommand, _
+                    blnSucceeded = ExecuteSql(dbCommand, _
                                               intRetryCount, _
                                               Nothing, _
                                               Nothing, _
                                               GetSqlTextForDelete("SENCOM", strSearch))
                 End If
-                If Not blnUndoCheck Then
+                If Not blnSucceeded Then
                     Exit For
                 End If
             Next ii
         Catch expUpd As ExceptionDbUpdate
             expDb = expUpd
-        Catch expOle As Exception
-            expDb = New ExceptionDbUpdate(expOle.Message, expOle)
+        Catch exp As Exception
+            expDb = New ExceptionDbUpdate(exp.Message, exp)
         End Try
         If Not expDb Is Nothing Then
-            blnUndoCheck = False
+            blnSucceeded = False
             Throw expDb
         End If
-        Return blnUndoCheck
+        Return blnSucceeded
     End Function
 
 #Region "Private Methods"
@@ -809,14 +805,14 @@ Public Class SettingBasis
         blnSet = (Not dbOperate Is Nothing) And (Not usrAccount Is Nothing)
         '更新書き込みで使うCustのテーブルはデータベース内のデータがText型を使っている
         '為の処理
-        Const cString As String = " WHERE "
+        Const cWhere As String = " WHERE "
         Dim strWhere As String = Nothing
         If Not String.IsNullOrEmpty(strWheres) Then
-            strWhere = cString & strWheres
+            strWhere = cWhere & strWheres
         End If
-        Dim intValues As Integer = 0
-        If Not strFields Is Nothing Then intValues = UBound(strFields)
-        Dim strValue(intValues) As String
+        Dim intUpperBound As Integer = 0
+        If Not strFields Is Nothing Then intUpperBound = UBound(strFields)
+        Dim strValue(intUpperBound) As String
         Dim ii As Integer
         If Not strFields Is Nothing Then
             For ii = 0 To UBound(strFields)
@@ -824,17 +820,17 @@ Public Class SettingBasis
                 strValue(ii) = strValues(ii)
             Next ii
             If mDbKind = DatabaseKind.SqlServer Then
-                Dim strField As String = ""
+                Dim strUnicodeFields As String = ""
                 If strTable = "SENCOM" Then
-                    strField = "c_data,c_wk,c_swk,c_ad,c_seki,c_scd,c_ad1,c_ad2"
+                    strUnicodeFields = "c_data,c_wk,c_swk,c_ad,c_seki,c_scd,c_ad1,c_ad2"
                 End If
                 If strTable = "汎用マスタ" Then
-                    strField = "DataS"
+                    strUnicodeFields = "DataS"
                 End If
                 For jj As Integer = 0 To UBound(strFields)
                     ' Columns are found by substring search in the list. Only values that are
                     ' quoted on both ends get N; the unquoted literal NULL is left as it is.
-                    If strField.IndexOf(strFields(jj)) >= 0 Then
+                    If strUnicodeFields.IndexOf(strFields(jj)) >= 0 Then
                         Dim intLen As Integer = Len(strValue(jj))
                         If intLen >= 2 And Right(strValue(jj), 1) = "'" And Left(strValue(jj), 1) = "'" Then
                             strValue(jj) = "N" & strValue(jj)
