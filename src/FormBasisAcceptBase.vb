@@ -1,6 +1,5 @@
 Option Strict On
 Option Explicit On
-Imports Ionic.Zip
 Partial Public Class FormBasisAcceptBase
     Inherits FormBasisContents
     Public NowDateTime As Date

@@ -1,9 +1,5 @@
 Option Compare Text
 
-Imports System.Runtime.InteropServices
-Imports System.Data.SqlClient
-Imports Microsoft.Office.Interop
-
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class 上流連携_当日用分割処理
     Inherits 上流連携_Basis

@@ -1,7 +1,6 @@
 Option Compare Text
 
 Imports System.Data.OleDb
-Imports ExcelCreator
 
 Partial Public Class 上流連携_当日用分割処理
     Inherits 上流連携_Basis

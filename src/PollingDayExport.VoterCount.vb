@@ -1,7 +1,6 @@
 Option Compare Text
 Option Strict Off
 Option Explicit On
-Imports Microsoft.VisualBasic.Compatibility
 Partial Public Class 上流連携_当日用分割処理
 	Inherits 上流連携_Basis
 	
