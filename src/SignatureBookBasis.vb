@@ -30,7 +30,7 @@ Public Partial Class 署名簿_Basis
     ''' Holds the column indexes of cells that failed CanAccept or IsInputData.
     ''' GetNotInputColumnsName turns them into a message.
     ''' </summary>
-    Protected wMessageArray As New ArrayList 'メッセージ配列
+    Protected wErrorColumns As New ArrayList '入力エラー列の配列
 
     ''' <summary>
     ''' 照合マスターのデータ数
@@ -277,23 +277,23 @@ Public Partial Class 署名簿_Basis
         Me.DGVSign.Columns.Add("colToWrite2", "代筆情報")
         Me.DGVSign.Columns("colToWrite2").Width = 150
         Me.DGVSign.Columns("colToWrite2").Visible = False
-        Dim SignResult2 As System.Windows.Forms.DataGridViewComboBoxColumn
-        SignResult2 = New System.Windows.Forms.DataGridViewComboBoxColumn
+        Dim compareColumn As System.Windows.Forms.DataGridViewComboBoxColumn
+        compareColumn = New System.Windows.Forms.DataGridViewComboBoxColumn
         Dim sqlstr As String =
                          "SELECT CodeI,CodeS FROM [汎用マスタ] where ID = 'SGJ00' ORDER BY DataI"
         Dim data As DataTable = Nothing
 
         ' data is still Nothing here, so the combo draws from the Items filled below.
-        SignResult2.DataSource = data
-        SignResult2.ValueMember = "Code"
-        SignResult2.DisplayMember = "Text"
+        compareColumn.DataSource = data
+        compareColumn.ValueMember = "Code"
+        compareColumn.DisplayMember = "Text"
 
         Try
             data = AppGlobal.DB.GetDataTable(sqlstr)
             Dim cnt As Integer
             For cnt = 0 To data.Rows.Count - 1
                 '「照合」欄のコンボボックスの内容書き
-                SignResult2.Items.Add(New CodeItemString("" & Me.GetString(data.Rows(cnt)("CodeS")) & "", "" & Me.GetString(data.Rows(cnt)("CodeI")) & ""))
+                compareColumn.Items.Add(New CodeItemString("" & Me.GetString(data.Rows(cnt)("CodeS")) & "", "" & Me.GetString(data.Rows(cnt)("CodeI")) & ""))
             Next cnt
             '現在のマスタ登録数を取得する
             Me.mstCheckRowsCount = data.Rows.Count
@@ -305,21 +305,21 @@ Public Partial Class 署名簿_Basis
             End If
         End Try
         'データグリッドビューへ追加
-        SignResult2.DataPropertyName = "colCompare"
+        compareColumn.DataPropertyName = "colCompare"
         ' Inserting the combo in front of colAcceptDay shifts every later column by one. The final
         ' order is colNum 0, colBook 1, colPage 2, colLine 3, colSignDay 4, colCompare 5,
         ' colAcceptDay 6, colDealingTerminal 7, colToWrite 8, colDiff 9, colToWrite2 10. The
         ' double-click handler reads Cells(0), (8), (9) and (10) by position, so adding or moving
         ' a column changes which cell it reads.
-        Me.DGVSign.Columns.Insert(Me.DGVSign.Columns("colAcceptDay").Index, SignResult2)
+        Me.DGVSign.Columns.Insert(Me.DGVSign.Columns("colAcceptDay").Index, compareColumn)
         ' colPage is hidden at this point, so the wider 170 is used.
         If Not Me.DGVSign.Columns("colPage").Visible Then
-            SignResult2.Width = 170
+            compareColumn.Width = 170
         Else
-            SignResult2.Width = 120
+            compareColumn.Width = 120
         End If
-        SignResult2.Name = "colCompare"
-        SignResult2.HeaderText = "照合"
+        compareColumn.Name = "colCompare"
+        compareColumn.HeaderText = "照合"
         'ソートを無効にする
         For Each column As DataGridViewColumn In Me.DGVSign.Columns
             ' Sorting would move rows away from their No values, which are saved as 処理ID and used
@@ -493,12 +493,12 @@ Public Partial Class 署名簿_Basis
     ''' <returns>比較の結果最も近い年月日。</returns>
     ''' <remarks>入力された月日の今年・前年・翌年のうち本日に最も近い日付を返します。</remarks>
     Private Function getNearDate(ByRef wStrDate As String) As String
-        Dim myRelations As ArrayList
+        Dim distances As ArrayList
         Dim resultDate As ArrayList
         Dim dtmYear As DateTime
         Dim pastDate As DateTime
         Dim futureDate As DateTime
-        Dim datePerson As String = "MMdd"
+        Dim dateFormat As String = "MMdd"
         Dim diff As Long
         Dim diffPast As Long
         Dim diffFuture As Long
@@ -514,7 +514,7 @@ Public Partial Class 署名簿_Basis
             ' With no year in the pattern the date falls in the current year. "0229" outside a
             ' leap year therefore throws and comes back unchanged. Any text that is not a valid
             ' two-digit month and day is returned as it is.
-            dtmYear = DateTime.ParseExact(wStrDate, datePerson, Nothing)
+            dtmYear = DateTime.ParseExact(wStrDate, dateFormat, Nothing)
         Catch ex As Exception
             Return wStrDate
         End Try
@@ -548,11 +548,11 @@ Public Partial Class 署名簿_Basis
             diffFuture = diffFuture * (-1)
         End If
 
-        myRelations = New ArrayList
+        distances = New ArrayList
         resultDate = New ArrayList
-        myRelations.Add(diff)
-        myRelations.Add(diffPast)
-        myRelations.Add(diffFuture)
+        distances.Add(diff)
+        distances.Add(diffPast)
+        distances.Add(diffFuture)
 
         resultDate.Add(New CodeItemString(CStr(dtmYear), CStr(diff)))
         resultDate.Add(New CodeItemString(CStr(pastDate), CStr(diffPast)))
@@ -563,9 +563,9 @@ Public Partial Class 署名簿_Basis
         ' On a tie IndexOf returns the earliest entry, so this year wins over the previous year
         ' and the previous year over the next. The nearest of the three dates is never much more
         ' than half a year away, so a match is always found within 0 to 365.
-        For intPlace As Long = 0 To 365
-            If 0 <= myRelations.IndexOf(intPlace) Then
-                wStrDate = CType(resultDate(myRelations.IndexOf(intPlace)), CodeItemString).Text
+        For lngDays As Long = 0 To 365
+            If 0 <= distances.IndexOf(lngDays) Then
+                wStrDate = CType(resultDate(distances.IndexOf(lngDays)), CodeItemString).Text
                 Exit For
             End If
         Next
@@ -682,9 +682,6 @@ Public Partial Class 署名簿_Basis
                 ' For example, "03" typed with five choices becomes "3". Larger numbers stay as
                 ' typed.
                 If Me.mstCheckRowsCount > Format.ParseInteger(e.FormattedValue) Then
-                    Dim cbc As DataGridViewComboBoxColumn = _
-                        CType(dgv.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
-
                     '選択肢を消してしまう場合は元の値をいれる
                     dgv(e.ColumnIndex, e.RowIndex).Value = CStr(Format.ParseInteger(e.FormattedValue))
                 End If
@@ -710,14 +707,13 @@ Public Partial Class 署名簿_Basis
         Handles DGVSign.RowHeaderMouseDoubleClick
 
         Dim cell As DataGridViewCell
-        Dim delCheck As Boolean
-        Dim cnstRowIndex As Integer = 0
+        Dim deleteRowIndex As Integer = 0
         Dim notInput As String
         Dim notAccept As String
 
         ' The row of the last selected cell is the one deleted.
         For Each cell In DGVSign.SelectedCells
-            cnstRowIndex = cell.RowIndex
+            deleteRowIndex = cell.RowIndex
         Next
 
         If Not Me.ShowQuestionBox(Me, "選択した署名簿情報を表から削除しますか？") Then
@@ -728,9 +724,8 @@ Public Partial Class 署名簿_Basis
         Dim 修正検査OK As Boolean = True
         '全てが入力されていなければ削除処理を認めません。
         Dim 入力検査OK As Boolean = True
-        Dim checkPoint As Integer = 0
         '　入力エラー情報配列初期化
-        Me.wMessageArray = New ArrayList
+        Me.wErrorColumns = New ArrayList
 
         ' Count - 2 leaves out the last row, which is the blank entry row. The current row is
         ' skipped because it is the one being deleted.
@@ -740,11 +735,10 @@ Public Partial Class 署名簿_Basis
                 修正検査OK = Me.IsInputData(checkCount)
                 If Not 修正検査OK Then
                     入力検査OK = False
-                    checkPoint = checkCount
                 End If
             End If
         Next
-        notInput = Me.GetNotInputColumnsName(wMessageArray, "不正")
+        notInput = Me.GetNotInputColumnsName(wErrorColumns, "不正")
         If Not 入力検査OK Then
             Me.ShowInformationBox(Me, "削除処理を行うことができません。" & notInput & "")
             Me.DGVSign.SelectionMode = DataGridViewSelectionMode.CellSelect
@@ -757,13 +751,12 @@ Public Partial Class 署名簿_Basis
                 修正検査OK = Me.CanAccept(checkCount)
                 If Not 修正検査OK Then
                     入力検査OK = False
-                    checkPoint = checkCount
                 End If
             End If
         Next
-        ' Reaching here means the first pass recorded nothing, so wMessageArray holds only what
+        ' Reaching here means the first pass recorded nothing, so wErrorColumns holds only what
         ' CanAccept added.
-        notAccept = Me.GetNotInputColumnsName(wMessageArray, "未入力")
+        notAccept = Me.GetNotInputColumnsName(wErrorColumns, "未入力")
         If Not 入力検査OK Then
             Me.ShowInformationBox(Me, "削除処理を行うことができません。" & notAccept & "")
             Me.DGVSign.SelectionMode = DataGridViewSelectionMode.CellSelect
@@ -771,20 +764,20 @@ Public Partial Class 署名簿_Basis
         End If
 
 
-        入力検査OK = Me.IsExistSign(cnstRowIndex)
+        入力検査OK = Me.IsSignUnregistered(deleteRowIndex)
         If Not 入力検査OK Then
             '入力されている値が既に使われているか否か
             Me.ShowInformationBox(Me, "削除処理を行うことができません。" & "↓↓" & "入力されている簿冊番号・頁番号・行番号はすでに使用されています。")
             Me.DGVSign.Select()
             Me.Refresh()
-            Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colBook").Index, cnstRowIndex)
-            Me.DGVSign.Rows(cnstRowIndex).Selected = True
+            Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colBook").Index, deleteRowIndex)
+            Me.DGVSign.Rows(deleteRowIndex).Selected = True
             Me.DGVSign.SelectionMode = DataGridViewSelectionMode.CellSelect
             Exit Sub
         End If
 
         '選択された行を削除する
-        Me.DGVSign.Rows.RemoveAt(cnstRowIndex)
+        Me.DGVSign.Rows.RemoveAt(deleteRowIndex)
 
         '削除した後、処理IDの再採番
         For delCount As Integer = 0 To Me.DGVSign.Rows.Count - 1
@@ -795,7 +788,7 @@ Public Partial Class 署名簿_Basis
         Next
         ' The deletion is written straight away: the voter's stored entries are replaced with the
         ' remaining rows.
-        delCheck = Me.CanSqlCreate()
+        Me.CanSqlCreate()
 
         Me.DGVSign.VirtualMode = True
         Me.DGVSign.VirtualMode = False
@@ -852,29 +845,29 @@ Public Partial Class 署名簿_Basis
     ''' <summary>
     ''' 必須項目の入力がされているか否かを確認する
     ''' </summary>
-    ''' <param name="RowCount">チェックする行番号</param>
+    ''' <param name="rowIndex">チェックする行番号</param>
     ''' <returns>すべての必須項目に入力がある場合はTRUEを返す</returns>
-    Protected Function CanAccept(ByRef RowCount As Integer) As Boolean
+    Protected Function CanAccept(ByRef rowIndex As Integer) As Boolean
         CanAccept = True
 
         ' Checked right to left (line, page, book), so the current cell ends on the leftmost
-        ' failing column. Each failure adds that column's index to wMessageArray.
-        If Not Me.canAcceptNum("colLine", RowCount) Then
-            Me.wMessageArray.Add(Me.DGVSign.Columns("colLine").Index)
-            Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colLine").Index, RowCount)
+        ' failing column. Each failure adds that column's index to wErrorColumns.
+        If Not Me.canAcceptNum("colLine", rowIndex) Then
+            Me.wErrorColumns.Add(Me.DGVSign.Columns("colLine").Index)
+            Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colLine").Index, rowIndex)
             CanAccept = False
         End If
         ' Initialize hides colPage, so the page number is normally not required.
         If Me.DGVSign.Columns("colPage").Visible Then
-            If Not Me.canAcceptNum("colPage", RowCount) Then
-                Me.wMessageArray.Add(Me.DGVSign.Columns("colPage").Index)
-                Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colPage").Index, RowCount)
+            If Not Me.canAcceptNum("colPage", rowIndex) Then
+                Me.wErrorColumns.Add(Me.DGVSign.Columns("colPage").Index)
+                Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colPage").Index, rowIndex)
                 CanAccept = False
             End If
         End If
-        If Not Me.canAcceptNum("colBook", RowCount) Then
-            Me.wMessageArray.Add(Me.DGVSign.Columns("colBook").Index)
-            Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colBook").Index, RowCount)
+        If Not Me.canAcceptNum("colBook", rowIndex) Then
+            Me.wErrorColumns.Add(Me.DGVSign.Columns("colBook").Index)
+            Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colBook").Index, rowIndex)
             CanAccept = False
         End If
 
@@ -884,30 +877,30 @@ Public Partial Class 署名簿_Basis
     ''' <summary>
     ''' 必須項目の入力はされていて値が設定されているか否かを確認する
     ''' </summary>
-    ''' <param name="RowCount">チェックする行番号</param>
+    ''' <param name="rowIndex">チェックする行番号</param>
     ''' <returns>全てに不正な値が入っていない場合にTRUEを返す。</returns>
-    Protected Function IsInputData(ByRef RowCount As Integer) As Boolean
+    Protected Function IsInputData(ByRef rowIndex As Integer) As Boolean
         IsInputData = True
 
         ' Dates are checked only when present. An empty date passes here and is saved as
         ' Date.MinValue.
-        If Me.DGVSign.Rows(RowCount).Cells("colAcceptDay").Value IsNot Nothing Then
-            If Not Me.DGVSign.Rows(RowCount).Cells("colAcceptDay").Value.Equals("") Then
+        If Me.DGVSign.Rows(rowIndex).Cells("colAcceptDay").Value IsNot Nothing Then
+            If Not Me.DGVSign.Rows(rowIndex).Cells("colAcceptDay").Value.Equals("") Then
                 '入力項目は入っているが、値が不正な場合
-                If Not Me.canAcceptDay("colAcceptDay", RowCount) Then
-                    Me.wMessageArray.Add(Me.DGVSign.Columns("colAcceptDay").Index)
-                    Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colAcceptDay").Index, RowCount)
+                If Not Me.canAcceptDay("colAcceptDay", rowIndex) Then
+                    Me.wErrorColumns.Add(Me.DGVSign.Columns("colAcceptDay").Index)
+                    Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colAcceptDay").Index, rowIndex)
                     IsInputData = False
                 End If
             End If
         End If
 
-        If Me.DGVSign.Rows(RowCount).Cells("colSignDay").Value IsNot Nothing Then
-            If Not Me.DGVSign.Rows(RowCount).Cells("colSignDay").Value.Equals("") Then
+        If Me.DGVSign.Rows(rowIndex).Cells("colSignDay").Value IsNot Nothing Then
+            If Not Me.DGVSign.Rows(rowIndex).Cells("colSignDay").Value.Equals("") Then
                 '入力項目は入っているが、値が不正な場合
-                If Not Me.canAcceptDay("colSignDay", RowCount) Then
-                    Me.wMessageArray.Add(Me.DGVSign.Columns("colSignDay").Index)
-                    Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colSignDay").Index, RowCount)
+                If Not Me.canAcceptDay("colSignDay", rowIndex) Then
+                    Me.wErrorColumns.Add(Me.DGVSign.Columns("colSignDay").Index)
+                    Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colSignDay").Index, rowIndex)
                     IsInputData = False
                 End If
             End If
@@ -919,14 +912,14 @@ Public Partial Class 署名簿_Basis
     ''' 必須項目に入力がされているか否かを確認する
     ''' </summary>
     ''' <param name="ColumnName">チェックするDataGridViewの列名</param>
-    ''' <param name="RowCount">チェックする行番号</param>
+    ''' <param name="rowIndex">チェックする行番号</param>
     ''' <returns>必須項目すべてに入力がある場合にTRUEを返す</returns>
-    Private Function canAcceptNum(ByRef ColumnName As String, ByRef RowCount As Integer) As Boolean
-        canAcceptNum = AppGlobal.Format.TryParseInteger(Me.DGVSign.Rows(RowCount).Cells(ColumnName).Value)
+    Private Function canAcceptNum(ByRef ColumnName As String, ByRef rowIndex As Integer) As Boolean
+        canAcceptNum = AppGlobal.Format.TryParseInteger(Me.DGVSign.Rows(rowIndex).Cells(ColumnName).Value)
 
         If canAcceptNum Then
             ' Only positive whole numbers count as entered, so 0 and negatives fail.
-            If CInt(Me.DGVSign.Rows(RowCount).Cells(ColumnName).Value) <= 0 Then
+            If CInt(Me.DGVSign.Rows(rowIndex).Cells(ColumnName).Value) <= 0 Then
                 canAcceptNum = False
             End If
         End If
@@ -937,27 +930,27 @@ Public Partial Class 署名簿_Basis
     ''' 必須項目に入力がされているか否かを確認する
     ''' </summary>
     ''' <param name="ColumnName">チェックするDataGridViewの列名</param>
-    ''' <param name="RowCount">チェックする行番号</param>
+    ''' <param name="rowIndex">チェックする行番号</param>
     ''' <returns>必須項目すべてに入力がある場合にTRUEを返す</returns>
-    Private Function canAcceptDay(ByRef ColumnName As String, ByRef RowCount As Integer) As Boolean
-        canAcceptDay = AppGlobal.Format.TryParseDate(Me.DGVSign.Rows(RowCount).Cells(ColumnName).Value)
+    Private Function canAcceptDay(ByRef ColumnName As String, ByRef rowIndex As Integer) As Boolean
+        canAcceptDay = AppGlobal.Format.TryParseDate(Me.DGVSign.Rows(rowIndex).Cells(ColumnName).Value)
 
     End Function
 
     ''' <summary>
     ''' エラーメッセージを作成する
     ''' </summary>
-    ''' <param name="wMessageArray">エラー情報配列</param>
+    ''' <param name="wErrorColumns">エラー情報配列</param>
     ''' <param name="wMessage">不正・未入力メッセージ</param>
     ''' <returns>エラーメッセージ</returns>
-    Protected Function GetNotInputColumnsName(ByRef wMessageArray As ArrayList, ByRef wMessage As String) As String
+    Protected Function GetNotInputColumnsName(ByRef wErrorColumns As ArrayList, ByRef wMessage As String) As String
         Dim returnMessage As String = String.Empty
 
         '重複削除処理
-        wMessageArray.Sort()
-        For checkDub As Integer = 0 To wMessageArray.Count - 1
-            If Not (checkDub < wMessageArray.Count - 1 AndAlso wMessageArray(checkDub).Equals(wMessageArray(checkDub + 1))) Then
-                returnMessage &= "" & Me.DGVSign.Columns(CType(wMessageArray(checkDub), Integer)).HeaderText & "・"
+        wErrorColumns.Sort()
+        For checkDub As Integer = 0 To wErrorColumns.Count - 1
+            If Not (checkDub < wErrorColumns.Count - 1 AndAlso wErrorColumns(checkDub).Equals(wErrorColumns(checkDub + 1))) Then
+                returnMessage &= "" & Me.DGVSign.Columns(CType(wErrorColumns(checkDub), Integer)).HeaderText & "・"
             End If
         Next
         ' Empty when nothing was recorded. Otherwise the trailing "・" is cut.
@@ -989,7 +982,7 @@ Public Partial Class 署名簿_Basis
         For i = 0 To Me.DGVSign.Rows.Count - 1
             ' Only the last row is tested. When it lacks a required number it is taken as the
             ' blank entry row and left out, and every other row is inserted as it stands.
-            ' CanAccept also moves the current cell and adds to wMessageArray on each call.
+            ' CanAccept also moves the current cell and adds to wErrorColumns on each call.
             If Not Me.CanAccept(Me.DGVSign.Rows.Count - 1) Then
                 If i.Equals(Me.DGVSign.Rows.Count - 1) Then
                     Exit For
@@ -1096,7 +1089,6 @@ Public Partial Class 署名簿_Basis
         Dim trIndex As Integer
         Dim cmIndex As Integer
         Dim wIndex As Integer
-        Dim nCount As Integer
         Try
             AppGlobal.DB.OpenConnection(False)
             transaction = AppGlobal.DB.GetDataTransaction(IsolationLevel.Serializable)
@@ -1110,7 +1102,7 @@ Public Partial Class 署名簿_Basis
                 For wIndex = 0 To wSqlArray.Count - 1
                     cm(cmIndex).CommandText = (wSqlArray(wIndex))
                     'SQL発行
-                    nCount = cm(cmIndex).ExecuteNonQuery
+                    cm(cmIndex).ExecuteNonQuery()
                     If Not success Then
                         Me.ShowErrorBox(AppGlobal.User, "署名簿情報を更新できませんでした。", Nothing, cm(cmIndex))
                         Exit For
@@ -1224,36 +1216,36 @@ Public Partial Class 署名簿_Basis
     ''' 署名簿情報テーブルにて削除対象のレコード以外で該当する値が入力されているか
     ''' 否かを返す
     ''' </summary>
-    ''' <param name="wRowCount">削除対象の行番号</param>
+    ''' <param name="wExcludeRowIndex">削除対象の行番号</param>
     ''' <returns>重複がない場合にTRUEを返す</returns>
-    Protected Function IsExistSign(ByRef wRowCount As Integer) As Boolean
+    Protected Function IsSignUnregistered(ByRef wExcludeRowIndex As Integer) As Boolean
         Dim ExistCheckOK As Boolean = True
         Dim wBook As Integer
         Dim wPage As Integer
         Dim wLine As Integer
-        Dim ListStrCnt As New ArrayList
+        Dim sqlList As New ArrayList
         Dim checkExistCount As Integer
         Dim data As DataTable
         Dim wSqlStr As String = String.Empty
 
         '各処理ID毎に文字列を生成する
-        For processID As Integer = 0 To Me.DGVSign.Rows.Count - 1
+        For rowIndex As Integer = 0 To Me.DGVSign.Rows.Count - 1
 
             '処理ID毎に入力された内容を取得する
-            If Me.GetString(Me.DGVSign.Rows(processID).Cells("colBook").Value) = "" Then
+            If Me.GetString(Me.DGVSign.Rows(rowIndex).Cells("colBook").Value) = "" Then
                 wBook = Integer.MinValue
             Else
-                wBook = Me.DGVSign.Rows(processID).Cells("colBook").Value
+                wBook = Me.DGVSign.Rows(rowIndex).Cells("colBook").Value
             End If
-            If Me.GetString(Me.DGVSign.Rows(processID).Cells("colPage").Value) = "" Then
+            If Me.GetString(Me.DGVSign.Rows(rowIndex).Cells("colPage").Value) = "" Then
                 wPage = Integer.MinValue
             Else
-                wPage = Me.DGVSign.Rows(processID).Cells("colPage").Value
+                wPage = Me.DGVSign.Rows(rowIndex).Cells("colPage").Value
             End If
-            If Me.GetString(Me.DGVSign.Rows(processID).Cells("colLine").Value) = "" Then
+            If Me.GetString(Me.DGVSign.Rows(rowIndex).Cells("colLine").Value) = "" Then
                 wLine = Integer.MinValue
             Else
-                wLine = Me.DGVSign.Rows(processID).Cells("colLine").Value
+                wLine = Me.DGVSign.Rows(rowIndex).Cells("colLine").Value
             End If
 
             ' For each row, a match is a stored record with the same book, page and line, either
@@ -1263,7 +1255,7 @@ Public Partial Class 署名簿_Basis
 
             'サーバー側に現在追加しようとしているレコード以外で該当する値が存在するか
             wSqlStr &= " WHERE " + _
-                            "(NOT 処理ID = " & CStr(Me.DGVSign.Rows(processID).Cells("colNum").Value) & ""
+                            "(NOT 処理ID = " & CStr(Me.DGVSign.Rows(rowIndex).Cells("colNum").Value) & ""
             wSqlStr &= " AND 簿冊番号 = " & wBook & ""
             wSqlStr &= " AND 頁番号 = " & wPage & ""
             wSqlStr &= " AND 行番号 = " & wLine & ""
@@ -1276,23 +1268,23 @@ Public Partial Class 署名簿_Basis
             wSqlStr &= " AND 行番号 = " & wLine & ""
             wSqlStr &= " AND NOT 個人番号 = " & Me.GetLong(Me.DataVoter("個人番号")) & ")"
 
-            ListStrCnt.Add(wSqlStr)
-        Next processID
+            sqlList.Add(wSqlStr)
+        Next rowIndex
 
         ' Integer.MinValue keeps every row's query. Any other value drops the query for that row.
-        If Not wRowCount.Equals(Integer.MinValue) Then
-            ListStrCnt.RemoveAt(wRowCount)
+        If Not wExcludeRowIndex.Equals(Integer.MinValue) Then
+            sqlList.RemoveAt(wExcludeRowIndex)
         End If
 
         '既にレコードに追加された各処理ID毎の文字列で順次検索する
-        For checkExistCount = 0 To ListStrCnt.Count - 1
-            data = Me.getTableData(CStr(ListStrCnt(checkExistCount)), "署名簿情報検索中にエラーが発生しました。")
+        For checkExistCount = 0 To sqlList.Count - 1
+            data = Me.getTableData(CStr(sqlList(checkExistCount)), "署名簿情報検索中にエラーが発生しました。")
             If data Is Nothing Then Return False
             If data.Rows.Count > 0 Then
                 ' The query of the dropped row is gone from the list, so later queries sit one
                 ' place above their grid row.
                 Dim gridRow As Integer = checkExistCount
-                If Not wRowCount.Equals(Integer.MinValue) AndAlso checkExistCount >= wRowCount Then gridRow += 1
+                If Not wExcludeRowIndex.Equals(Integer.MinValue) AndAlso checkExistCount >= wExcludeRowIndex Then gridRow += 1
                 Me.DGVSign.Select()
                 Me.Refresh()
                 Me.DGVSign.CurrentCell = Me.DGVSign(Me.DGVSign.Columns("colBook").Index, gridRow)

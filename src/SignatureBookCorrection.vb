@@ -41,7 +41,6 @@ Public Class 署名簿_補正登録
 
     '初期処理
     Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim sSql As String
         Dim dt As DataTable = Nothing
         Dim cDefMado As String
 
@@ -303,11 +302,11 @@ Public Class 署名簿_補正登録
     'クリアボタン
     Private Sub BtnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClear.Click
 
-        Dim canUpdate As Boolean
+        Dim canClear As Boolean
 
         If mIsEdit Then
-            canUpdate = ShowQuestionBox(Me, "編集中の情報を保存せずに画面をクリアしますか？", False)
-            If Not canUpdate Then
+            canClear = ShowQuestionBox(Me, "編集中の情報を保存せずに画面をクリアしますか？", False)
+            If Not canClear Then
                 Return
             End If
         End If
@@ -328,11 +327,11 @@ Public Class 署名簿_補正登録
 
     Private Sub Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        Dim canUpdate As Boolean
+        Dim canClose As Boolean
 
         If mIsEdit Then
-            canUpdate = ShowQuestionBox(Me, "編集中の情報を保存せずに画面を閉じますか？", False)
-            If Not canUpdate Then
+            canClose = ShowQuestionBox(Me, "編集中の情報を保存せずに画面を閉じますか？", False)
+            If Not canClose Then
                 e.Cancel = True
             End If
         End If
@@ -442,7 +441,7 @@ Public Class 署名簿_補正登録
 
         Dim canUpdate As Boolean        ' 更新されたか否か
         Dim dc As DbCommand() = Nothing
-        Dim dt As DbTransaction() = Nothing
+        Dim trans As DbTransaction() = Nothing
 
         canUpdate = True
 
@@ -451,18 +450,18 @@ Public Class 署名簿_補正登録
             DB.OpenConnection(False)
 
             '1つにトランザクション処理としてまとめる
-            dt = DB.GetDataTransaction(IsolationLevel.Serializable)
+            trans = DB.GetDataTransaction(IsolationLevel.Serializable)
             dc = DB.GetDataCommand()
 
 
             ' One command is paired with each transaction returned, and every statement runs on
             ' each of them.
-            For i = 0 To dt.Length - 1
-                dc(i).Transaction = dt(i)
+            For i = 0 To trans.Length - 1
+                dc(i).Transaction = trans(i)
             Next
 
             'SQL分をクエリ
-            For r = 0 To dt.Length - 1
+            For r = 0 To trans.Length - 1
                 For i = 0 To wSqlArray.Count - 1
                     dc(r).CommandText = wSqlArray(i)
                     Dim ret As Integer = dc(r).ExecuteNonQuery()
@@ -488,12 +487,12 @@ Public Class 署名簿_補正登録
         Try
 
             ' The single canUpdate flag decides commit or rollback for all transactions together.
-            If dt IsNot Nothing Then
-                For i = 0 To dt.Length - 1
+            If trans IsNot Nothing Then
+                For i = 0 To trans.Length - 1
                     If canUpdate Then
-                        dt(i).Commit()
+                        trans(i).Commit()
                     Else
-                        dt(i).Rollback()
+                        trans(i).Rollback()
                     End If
                 Next
             End If
@@ -515,12 +514,12 @@ Public Class 署名簿_補正登録
             Next
             dc = Nothing
         End If
-        If dt IsNot Nothing Then
-            For i = 0 To dt.Length - 1
-                dt(i).Dispose()
-                dt(i) = Nothing
+        If trans IsNot Nothing Then
+            For i = 0 To trans.Length - 1
+                trans(i).Dispose()
+                trans(i) = Nothing
             Next
-            dt = Nothing
+            trans = Nothing
         End If
 
         Return canUpdate
@@ -566,12 +565,12 @@ Public Class 署名簿_補正登録
         End Try
 
         ' AddYears moves February 29 to February 28 in a non-leap year.
-        Dim NowYear As DateTime = getTimeDate(WorkDate, -1)
+        Dim PrevYear As DateTime = getTimeDate(WorkDate, -1)
         Dim NextYear As DateTime = getTimeDate(WorkDate, 1)
 
         '現在日時との差分を抽出
         Dim diffInput As Long = DateDiff(DateInterval.Day, CType(Me.NowDateTime.ToString("yyyy/MM/dd"), DateTime), WorkDate)
-        Dim diffPrev As Long = DateDiff(DateInterval.Day, CType(Me.NowDateTime.ToString("yyyy/MM/dd"), DateTime), NowYear)
+        Dim diffPrev As Long = DateDiff(DateInterval.Day, CType(Me.NowDateTime.ToString("yyyy/MM/dd"), DateTime), PrevYear)
         Dim diffNext As Long = DateDiff(DateInterval.Day, CType(Me.NowDateTime.ToString("yyyy/MM/dd"), DateTime), NextYear)
 
         '抽出できた場合
@@ -601,7 +600,7 @@ Public Class 署名簿_補正登録
 
         'CodeItemStringに差分と日付を格納
         dateList.Add(New CodeItemString("" & WorkDate & "", "" & diffInput & ""))
-        dateList.Add(New CodeItemString("" & NowYear & "", "" & diffPrev & ""))
+        dateList.Add(New CodeItemString("" & PrevYear & "", "" & diffPrev & ""))
         dateList.Add(New CodeItemString("" & NextYear & "", "" & diffNext & ""))
 
         'インデックスを一つずつ増やして一番近い日付を返す

@@ -123,11 +123,11 @@ Public Class 署名簿_検索登録
     Protected Overrides Sub OnFunction08Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim FormH1410 As 署名簿_補正登録
-        Dim record1, record2 As String
-        record1 = String.Empty
-        record2 = String.Empty
+        Dim kanaName, birthDay As String
+        kanaName = String.Empty
+        birthDay = String.Empty
 
-        FormH1410 = New 署名簿_補正登録(record1, record2)
+        FormH1410 = New 署名簿_補正登録(kanaName, birthDay)
         FormH1410.ShowDialog()
 
         If FormH1410.ResultBook IsNot Nothing And FormH1410.ResultPage IsNot Nothing And FormH1410.ResultLine IsNot Nothing Then
@@ -178,24 +178,23 @@ Public Class 署名簿_検索登録
 
         Dim blnAns As Boolean = True '登録可能データ有無
         Dim blnAns_K As Boolean = False
-        Dim X As Integer
-        Dim Y As Integer = 0
-        Dim Z As Integer
+        Dim errColumn As Integer
+        Dim errRow As Integer = 0
+        Dim checkRow As Integer
         Dim strArray() As String
         Dim ErrMessage As String
         Dim ErrMessage2 As String
         Dim ErrKind As String = String.Empty
-        Dim FE As Integer
-        Dim FZ As Integer
+        Dim rowIndex As Integer
+        Dim lastCheckRow As Integer
         Dim intLastRow As Integer
 
-        X = 0
-        Me.wMessageArray = New ArrayList
+        errColumn = 0
+        Me.wErrorColumns = New ArrayList
 
-        Dim sw1 As Boolean = False
-        Dim sw2 As Boolean = False
+        Dim hasValidRow As Boolean = False
 
-        FZ = Me.DGVSign.Rows.Count - 1
+        lastCheckRow = Me.DGVSign.Rows.Count - 1
 
         ' Cleared first so a failed save never leaves the previous line number behind.
         JGyo = "" '初期化
@@ -203,29 +202,28 @@ Public Class 署名簿_検索登録
         ' A last row that cannot be accepted is the blank search row and is left out of the
         ' validity checks.
         If Not CanAccept(Me.DGVSign.Rows.Count - 1) Then
-            FZ = FZ - 1  '最終行は検索行とする
+            lastCheckRow = lastCheckRow - 1  '最終行は検索行とする
         End If
         ' CanAccept records the missing numbers; they are reported below as 未入力, not as 不正.
-        Me.wMessageArray = New ArrayList
+        Me.wErrorColumns = New ArrayList
 
-        For FE = 0 To FZ
+        For rowIndex = 0 To lastCheckRow
             ' A colCompare value of "0" marks a row as valid; a second such row stops the save.
-            If sw1 And Me.DGVSign.Rows(FE).Cells("colCompare").Value.Equals("0") Then
-                sw2 = True
+            If hasValidRow And Me.DGVSign.Rows(rowIndex).Cells("colCompare").Value.Equals("0") Then
                 Me.ShowInformationBox(Me, "有効な署名を複数登録することはできません。")
                 Return False
             Else
-                If Me.DGVSign.Rows(FE).Cells("colCompare").Value.Equals("0") Then
-                    sw1 = True
+                If Me.DGVSign.Rows(rowIndex).Cells("colCompare").Value.Equals("0") Then
+                    hasValidRow = True
                 End If
             End If
 
             ' colToWrite2 holds "$"-separated fields; when there are exactly 5 and the fifth is
             ' neither "0" nor empty, the row is proxy-invalid and cannot be valid.
-            strArray = Convert.ToString(Me.DGVSign.Rows(FE).Cells("colToWrite2").Value).Split("$"c)
+            strArray = Convert.ToString(Me.DGVSign.Rows(rowIndex).Cells("colToWrite2").Value).Split("$"c)
 
             If strArray.Length = 5 Then
-                If Me.DGVSign.Rows(FE).Cells("colCompare").Value.Equals("0") Then
+                If Me.DGVSign.Rows(rowIndex).Cells("colCompare").Value.Equals("0") Then
                     If Not strArray(4) = "0" And Not strArray(4) = "" Then
                         Me.ShowInformationBox(Me, "「代筆無効」では「有効」には出来ません。")
                         Return False
@@ -234,23 +232,23 @@ Public Class 署名簿_検索登録
             End If
         Next
 
-        ' Walking downward leaves Y on the lowest-index row that fails IsInputData, so the cursor
-        ' goes to the first bad row; if none fail, Y stays 0.
-        For Z = Me.DGVSign.Rows.Count - 1 To 0 Step -1
-            If Me.IsInputData(Z) Then
+        ' Walking downward leaves errRow on the lowest-index row that fails IsInputData, so the cursor
+        ' goes to the first bad row; if none fail, errRow stays 0.
+        For checkRow = Me.DGVSign.Rows.Count - 1 To 0 Step -1
+            If Me.IsInputData(checkRow) Then
             Else
-                Y = Z
-                X = Me.DGVSign.CurrentCell.ColumnIndex
+                errRow = checkRow
+                errColumn = Me.DGVSign.CurrentCell.ColumnIndex
             End If
-        Next Z
+        Next checkRow
 
-        ErrMessage = Me.GetNotInputColumnsName(Me.wMessageArray, "不正")
+        ErrMessage = Me.GetNotInputColumnsName(Me.wErrorColumns, "不正")
         If ErrMessage.Length > 0 Then
             Me.ShowInformationBox(Me, "" & ErrMessage & "")
             Me.DGVSign.Select()
             Me.Refresh()
-            Me.DGVSign.CurrentCell = Me.DGVSign(X, Y)
-            Me.DGVSign.Rows(Y).Selected = True
+            Me.DGVSign.CurrentCell = Me.DGVSign(errColumn, errRow)
+            Me.DGVSign.Rows(errRow).Selected = True
 
             Return False
         End If
@@ -265,36 +263,36 @@ Public Class 署名簿_検索登録
             ' ErrKind builds the message subject: "登録" for the last row, "更新" once for earlier
             ' rows, joined by a single "・", e.g. "登録・更新".
             ErrKind = ErrKind + "登録"
-            Y = intLastRow
-            X = Me.DGVSign.CurrentCell.ColumnIndex
+            errRow = intLastRow
+            errColumn = Me.DGVSign.CurrentCell.ColumnIndex
         End If
 
-        For FE = Me.DGVSign.Rows.Count - 2 To 0 Step -1
-            If Not Me.CanAccept(FE) Then
+        For rowIndex = Me.DGVSign.Rows.Count - 2 To 0 Step -1
+            If Not Me.CanAccept(rowIndex) Then
                 If ErrKind.Length > 0 And Not ErrKind.Contains("・") Then
                     ErrKind = ErrKind + "・"
                 End If
                 If Not ErrKind.Contains("更新") Then
                     ErrKind = ErrKind + "更新"
                     blnAns = False
-                    If Me.DGVSign.Rows(FE).Cells("colBook").Value Is Nothing Or Me.DGVSign.Rows(FE).Cells("colLine").Value Is Nothing Then
+                    If Me.DGVSign.Rows(rowIndex).Cells("colBook").Value Is Nothing Or Me.DGVSign.Rows(rowIndex).Cells("colLine").Value Is Nothing Then
                         blnAns_K = False
                     End If
                 End If
-                Y = FE
-                X = Me.DGVSign.CurrentCell.ColumnIndex
+                errRow = rowIndex
+                errColumn = Me.DGVSign.CurrentCell.ColumnIndex
             End If
         Next
 
-        ErrMessage2 = Me.GetNotInputColumnsName(Me.wMessageArray, "未入力")
+        ErrMessage2 = Me.GetNotInputColumnsName(Me.wErrorColumns, "未入力")
         ' More than one row with blnAns_K set asks for confirmation to update; declining returns
-        ' False with the cursor on row Y.
+        ' False with the cursor on row errRow.
         If Not blnAns And blnAns_K And Me.DGVSign.Rows.Count - 1 > 0 Then
             If Not Me.ShowQuestionBox(Me, "登録済みの署名情報の更新を行います、よろしいですか？", False) Then
                 Me.DGVSign.Select()
                 Me.Refresh()
-                Me.DGVSign.CurrentCell = Me.DGVSign(X, Y)
-                Me.DGVSign.Rows(Y).Selected = True
+                Me.DGVSign.CurrentCell = Me.DGVSign(errColumn, errRow)
+                Me.DGVSign.Rows(errRow).Selected = True
 
                 Return False
             End If
@@ -302,13 +300,13 @@ Public Class 署名簿_検索登録
             Me.ShowInformationBox(Me, "" & ErrKind & "を行うことのできる署名簿情報がありません。↓↓" & ErrMessage2 & "")
             Me.DGVSign.Select()
             Me.Refresh()
-            Me.DGVSign.CurrentCell = Me.DGVSign(X, Y)
-            Me.DGVSign.Rows(Y).Selected = True
+            Me.DGVSign.CurrentCell = Me.DGVSign(errColumn, errRow)
+            Me.DGVSign.Rows(errRow).Selected = True
             Return False
         End If
-        ' Integer.MinValue is passed to IsExistSign; the wording of the duplicate message follows
+        ' Integer.MinValue is passed to IsSignUnregistered; the wording of the duplicate message follows
         ' whether the page column is shown.
-        blnAns = Me.IsExistSign(Integer.MinValue)
+        blnAns = Me.IsSignUnregistered(Integer.MinValue)
         If Not blnAns Then
             If Me.DGVSign.Columns("colPage").Visible = True Then
                 Me.ShowInformationBox(Me, "入力された簿冊番号・頁番号・行番号はすでに登録されています。")
