@@ -1,8 +1,6 @@
 Option Compare Text
 
 Imports System.Data.Common
-Imports System.ComponentModel
-Imports Microsoft.VisualBasic.FileIO
 
 Partial Public Class 情報修正_個人情報修正
     Inherits 情報修正_Basis
@@ -17,7 +15,7 @@ Partial Public Class 情報修正_個人情報修正
     Private mVoteMaster As DataTable
     Private mCountryMaster As DataTable
     Private mVotorAttrMaster As DataTable
-    Private mLicenceMaster As DataTable
+    Private mQualificationMaster As DataTable
     Private mEditReasonMaster As DataTable
 
     '操作モード
@@ -188,20 +186,20 @@ Partial Public Class 情報修正_個人情報修正
         '-----------------------------------------------
         '個人情報・家族情報編集内容取得
         '-----------------------------------------------
-        For bListNo As Integer = 0 To 1
+        For sectionNo As Integer = 0 To 1
             'グリッドを選択
-            Dim eGrid As DataGridView
-            If bListNo = 0 Then
-                eGrid = Me.PersonInfoDGV
+            Dim grid As DataGridView
+            If sectionNo = 0 Then
+                grid = Me.PersonInfoDGV
             Else
-                eGrid = Me.ChangePersonDGV
+                grid = Me.ChangePersonDGV
             End If
             'データ取得
 
-            For Each r As DataGridViewRow In eGrid.Rows
+            For Each r As DataGridViewRow In grid.Rows
                 Dim pTitleName As String
-                Dim iBkValue As String
-                Dim iDataValue As String
+                Dim beforeText As String
+                Dim afterText As String
 
                 ' A row whose original-value cell carries the key foreground colour ends the whole
                 ' method with an empty string. Anything already collected is discarded, so the
@@ -211,20 +209,20 @@ Partial Public Class 情報修正_個人情報修正
                 Else
                     ' Hidden rows, such as the G code rows 35 to 39, are compared as well.
                     pTitleName = r.Cells(0).Value
-                    iBkValue = r.Cells(1).Value
+                    beforeText = r.Cells(1).Value
                     ' For combo cells EditedFormattedValue is the display text, so column 1 has to
                     ' hold display text too, or every combo row would look changed.
-                    iDataValue = r.Cells(2).EditedFormattedValue
-                    If iBkValue Is Nothing Then iBkValue = String.Empty
-                    If iDataValue Is Nothing Then iDataValue = String.Empty
+                    afterText = r.Cells(2).EditedFormattedValue
+                    If beforeText Is Nothing Then beforeText = String.Empty
+                    If afterText Is Nothing Then afterText = String.Empty
                     ' String.Equals is ordinal, so Option Compare Text does not apply and a change
                     ' only in letter case is still listed. Nothing was turned into an empty string
                     ' above, so Nothing against "" counts as unchanged.
-                    If iBkValue.Equals(iDataValue) = False Then
-                        If String.IsNullOrEmpty(iBkValue) Then iBkValue = "(設定なし)"
-                        If String.IsNullOrEmpty(iDataValue) Then iDataValue = "(設定なし)"
-                        ary(bListNo) = ary(bListNo) & vbNewLine & "　【" & pTitleName & "】" & vbNewLine & _
-                                                             "　　" & iBkValue & " → " & iDataValue
+                    If beforeText.Equals(afterText) = False Then
+                        If String.IsNullOrEmpty(beforeText) Then beforeText = "(設定なし)"
+                        If String.IsNullOrEmpty(afterText) Then afterText = "(設定なし)"
+                        ary(sectionNo) = ary(sectionNo) & vbNewLine & "　【" & pTitleName & "】" & vbNewLine & _
+                                                             "　　" & beforeText & " → " & afterText
                     End If
                 End If
 
@@ -235,21 +233,21 @@ Partial Public Class 情報修正_個人情報修正
         '世帯主
         If (Me.ChkHouseHolder.Visible) Then
             Dim pTitleName As String
-            Dim iBkValue As String
-            Dim iDataValue As String
+            Dim beforeText As String
+            Dim afterText As String
 
             ' Compared only while the check box is visible. The backup flag against the current
             ' check state decides the entry, which is appended to the person section.
             pTitleName = "世帯主"
-            iBkValue = "(設定なし)"
-            iDataValue = "(設定なし)"
+            beforeText = "(設定なし)"
+            afterText = "(設定なし)"
 
-            If mHouseHolderFlg_BK = True Then iBkValue = "(設定あり)"
-            If Me.ChkHouseHolder.Checked = True Then iDataValue = "(設定あり)"
+            If mHouseHolderFlg_BK = True Then beforeText = "(設定あり)"
+            If Me.ChkHouseHolder.Checked = True Then afterText = "(設定あり)"
 
-            If iBkValue.Equals(iDataValue) = False Then
+            If beforeText.Equals(afterText) = False Then
                 ary(0) = ary(0) & vbNewLine & "　【" & pTitleName & "】" & vbNewLine & _
-                                     "　　" & iBkValue & " → " & iDataValue
+                                     "　　" & beforeText & " → " & afterText
             End If
 
         End If
@@ -258,14 +256,14 @@ Partial Public Class 情報修正_個人情報修正
         For Each r As DataGridViewRow In ChangeInfoDGV.Rows
 
             Dim sName As String
-            Dim iBkColor As System.Drawing.Color
+            Dim cellBackColor As System.Drawing.Color
             '異動項目名
             sName = CStr(r.Cells(1).Value)
             'チェックボックス
-            iBkColor = r.Cells(2).Style.BackColor
+            cellBackColor = r.Cells(2).Style.BackColor
             ' Change rows are picked by the edited back colour, not by comparing values. A cell is
             ' listed only while it is painted with CELL_BACKCOLOR_EDITED.
-            If iBkColor.Equals(CELL_BACKCOLOR_EDITED) Then
+            If cellBackColor.Equals(CELL_BACKCOLOR_EDITED) Then
                 If CBool(r.Cells(2).EditedFormattedValue) Then
                     ary(2) = ary(2) & vbNewLine & "　【" & sName & "】 → 設定あり"
                 Else
@@ -274,18 +272,18 @@ Partial Public Class 情報修正_個人情報修正
             End If
 
             '異動届出日
-            iBkColor = r.Cells(3).Style.BackColor
-            If iBkColor.Equals(CELL_BACKCOLOR_EDITED) Then
-                Dim iValue As String = CStr(r.Cells(3).EditedFormattedValue)
-                If String.IsNullOrEmpty(iValue) Then iValue = "(設定なし)"
-                ary(2) = ary(2) & vbNewLine & "　【" & sName & " 異動届出日】 → " & iValue
+            cellBackColor = r.Cells(3).Style.BackColor
+            If cellBackColor.Equals(CELL_BACKCOLOR_EDITED) Then
+                Dim cellText As String = CStr(r.Cells(3).EditedFormattedValue)
+                If String.IsNullOrEmpty(cellText) Then cellText = "(設定なし)"
+                ary(2) = ary(2) & vbNewLine & "　【" & sName & " 異動届出日】 → " & cellText
             End If
             '異動日
-            iBkColor = r.Cells(4).Style.BackColor
-            If iBkColor.Equals(CELL_BACKCOLOR_EDITED) Then
-                Dim iValue As String = CStr(r.Cells(4).EditedFormattedValue)
-                If String.IsNullOrEmpty(iValue) Then iValue = "(設定なし)"
-                ary(2) = ary(2) & vbNewLine & "　【" & sName & " 異動日】 → " & iValue
+            cellBackColor = r.Cells(4).Style.BackColor
+            If cellBackColor.Equals(CELL_BACKCOLOR_EDITED) Then
+                Dim cellText As String = CStr(r.Cells(4).EditedFormattedValue)
+                If String.IsNullOrEmpty(cellText) Then cellText = "(設定なし)"
+                ary(2) = ary(2) & vbNewLine & "　【" & sName & " 異動日】 → " & cellText
             End If
         Next
 
@@ -314,7 +312,6 @@ Partial Public Class 情報修正_個人情報修正
     ''' <remarks></remarks>
     Private Function initPersonInfoDGV() As Boolean
 
-        Dim oCombo As New ControlBasisCombobox
 
         ' Setting 0 first drops rows from an earlier call, so the grid is rebuilt with exactly one
         ' row per title.
@@ -324,7 +321,7 @@ Partial Public Class 情報修正_個人情報修正
         Me.PersonInfoDGV.RowCount = mPersonInfoTitleTBL.Length
 
         For iRow As Integer = 0 To mPersonInfoTitleTBL.Length - 1
-            Me.PersonInfoDGV.Rows(iRow).HeaderCell.Value = CStr(iRow + 1).ToString
+            Me.PersonInfoDGV.Rows(iRow).HeaderCell.Value = CStr(iRow + 1)
 
             PersonInfoDGV(0, iRow).Value = mPersonInfoTitleTBL(iRow)
 
@@ -371,12 +368,12 @@ Partial Public Class 情報修正_個人情報修正
         PersonInfoDGV.Item(2, 5) = dtxt
         dtxt.ReadOnly = False
         '{"","選挙人属性",""}, 'fDaicho = string
-        Dim daicho As New DataGridViewComboBoxCell
-        daicho.DataSource = mVotorAttrMaster   '(DataTable)
-        daicho.ValueMember = "Code"
-        daicho.DisplayMember = "Text"
-        PersonInfoDGV.Item(2, 6) = daicho
-        daicho.ReadOnly = False
+        Dim attrCombo As New DataGridViewComboBoxCell
+        attrCombo.DataSource = mVotorAttrMaster   '(DataTable)
+        attrCombo.ValueMember = "Code"
+        attrCombo.DisplayMember = "Text"
+        PersonInfoDGV.Item(2, 6) = attrCombo
+        attrCombo.ReadOnly = False
 
         '{"","住所",""}, 'fAddress
         dtxt = New DataGridViewTextBoxCell
@@ -516,7 +513,7 @@ Partial Public Class 情報修正_個人情報修正
         dtxt.ReadOnly = False
         '{"","免許証番号",""}, 'fMenkyoNo
         Dim nLicence As New DataGridViewComboBoxCell
-        nLicence.DataSource = mLicenceMaster    ' (DataTable)
+        nLicence.DataSource = mQualificationMaster    ' (DataTable)
         nLicence.ValueMember = "Code"
         nLicence.DisplayMember = "Text"
         PersonInfoDGV.Item(2, 32) = nLicence

@@ -1,4 +1,4 @@
-' 個人情報修正の検索・更新・一覧の初期化と、入力欄・一覧のイベント（情報修正_個人情報修正 の残りの部分）。
+' 個人情報修正の検索・更新・一覧の初期化と、入力欄・一覧のイベント。
 Imports System.Data.Common
 Imports Mirenia.Constants
 
@@ -324,7 +324,7 @@ Partial Public Class 情報修正_個人情報修正
             Me.mVoteMaster = getCodeTable("SELECT [投票区コード],[投票区名] FROM [投票区情報] ORDER BY [投票区コード];")
             Me.mCountryMaster = getCodeTable("SELECT [c_key],[c_data] FROM [国籍マスタ] ORDER BY [c_key];")
             Me.mVotorAttrMaster = getCodeTable("SELECT [c_key],[c_data] FROM [選挙人属性マスタ] ORDER BY [c_key];")
-            Me.mLicenceMaster = getCodeTable("SELECT [c_key],[c_data] FROM [資格区分マスタ] ORDER BY [c_key];")
+            Me.mQualificationMaster = getCodeTable("SELECT [c_key],[c_data] FROM [資格区分マスタ] ORDER BY [c_key];")
             Me.mEditReasonMaster = getCodeTable("SELECT [c_key],[c_data] FROM [修正理由マスタ] ORDER BY [c_key];")
             Me.Mst性別 = GetMst性別()
 
@@ -361,7 +361,7 @@ Partial Public Class 情報修正_個人情報修正
         Me.ExecuteDayCombo.SelectedIndex = Me.ExecuteDayCombo.Items.Count - 1
     End Sub
 
-    ''' <summary>バーコードの設定（メニュー 700）はこの版にないので、読むマスタはありません。</summary>
+    ''' <summary>バーコードの設定のマスタは読まず、常に True を返します。</summary>
     Private Function GetMasterDataBarcode() As Boolean
         Return True
     End Function

@@ -30,11 +30,6 @@ Partial Public Class 情報修正_個人情報修正
     'DataGridViewの色
     Private ReadOnly CELL_BACKCOLOR_NORMAL As Color = Color.White
     Private ReadOnly CELL_BACKCOLOR_EDITED As Color = Color.PaleGreen
-    ''' <summary>
-    ''' Light grey background for cells the user cannot edit.
-    ''' </summary>
-    Private ReadOnly CELL_BACKCOLOR_READONLY As Color = Color.FromArgb(&HE0, &HE0, &HE0)
-    Private ReadOnly CELL_FORECOLOR_NORMAL As Color = Color.Black
     Private ReadOnly CELL_FORECOLOR_KEY As Color = Color.Red
     ''' <summary>
     '''  個人情報のタイトル／DBフィールド名の定義ヘッダ
@@ -62,10 +57,8 @@ Partial Public Class 情報修正_個人情報修正
     Private mChangePersonTitleTBL() As String = _
         New String() {"再転入回復日", "（異動先）自治体コード", "（異動先）〒", _
                       "（異動先）住所１", "（異動先）住所２"}
-    '個人情報欄の入力パネルの暗号化処理（連続1桁目か判断）
+    'Gコード（予備）の行を表示するか
     Private mGYobiFlg As Boolean = False
-    '個人情報行列の操作中フラグ
-    Private mCHANGEGUARD As Boolean = False
     ''' <summary>
     ''' An empty value means no search has been run yet. While it is empty, the Ctrl re-search stays
     ''' disabled.
@@ -73,7 +66,6 @@ Partial Public Class 情報修正_個人情報修正
     Private mCurrentSearchCondSql As String = String.Empty
     Private mHouseHolderCode As String = String.Empty
     Private mHouseHolderFlg_BK As Boolean = False
-    Private mDataGridViewComboBox_evt As Object = Nothing
 
     ''' <summary>
     ''' The key and "before update" fields start at MinValue or empty, which stands for no person or
@@ -401,13 +393,11 @@ Partial Public Class 情報修正_個人情報修正
         End Select
 
         '個人情報詳細欄の初期化
-        Dim resultFlg As Boolean
-        ' Each result overwrites the previous one, and none is checked, so a failing initializer
-        ' does not stop the load.
-        resultFlg = Me.GetMasterDataBarcode()
-        resultFlg = Me.initPersonInfoDGV()
-        resultFlg = Me.initChangePerInfoDGV()
-        resultFlg = Me.initChangeInfoDGV_Zyuk()
+        ' The results are not checked, so a failing initializer does not stop the load.
+        Me.GetMasterDataBarcode()
+        Me.initPersonInfoDGV()
+        Me.initChangePerInfoDGV()
+        Me.initChangeInfoDGV_Zyuk()
 
         'DGVの先頭にNoを表示する
         For i As Integer = 0 To ChangeInfoDGV.Rows.Count - 1
@@ -566,8 +556,6 @@ Partial Public Class 情報修正_個人情報修正
     ''' <remarks>検索時の条件で同じ個人を検索する</remarks>
     Private Sub ReCollationButton_Click(ByVal sender As System.Object, ByVal e As EventArgs) _
  Handles ReCollationButton.Click
-        Dim stResult As Boolean
-
         If Me.mbModified Then
             If Me.ShowQuestionBox(Me, "編集中の情報を保存せずに再照合しますか？", False) = False Then
                 Exit Sub
@@ -581,7 +569,7 @@ Partial Public Class 情報修正_個人情報修正
             PersonInfoDGV.Item(2, i).Style.BackColor = CELL_BACKCOLOR_NORMAL
         Next
         '異動情報初期化
-        stResult = initChangeInfoDGV_Zyuk()
+        initChangeInfoDGV_Zyuk()
 
         Me.searchPerson(SEARCH_TYPE.SEARCH_AGAIN, Nothing, Nothing)
 
