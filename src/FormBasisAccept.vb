@@ -22,15 +22,15 @@ Public Enum FunctionEnabledKind
     ALWAYS
 End Enum
 
-''' <summary>選挙人の状態（ShowDataAccept の引数。この版では項目を持ちません）</summary>
+''' <summary>選挙人の状態（ShowDataAccept の引数。項目を持ちません）</summary>
 Public Class InfoVoterState
 End Class
 
-''' <summary>選挙ごとの状態（ShowDataAccept の引数。この版では項目を持ちません）</summary>
+''' <summary>選挙ごとの状態（ShowDataAccept の引数。項目を持ちません）</summary>
 Public Class InfoElectionState
 End Class
 
-''' <summary>操作記録の画面（この版にはありません）</summary>
+''' <summary>操作記録の画面（中身はありません）</summary>
 Public Class Journal
 End Class
 
@@ -179,7 +179,7 @@ Public Class FormBasisAccept
         newLabel(PnlPersonal, "住所", 3, 145, True)
         TxtAddress1 = newDisplay(88, 142, 478)
         TxtAddress2 = newDisplay(88, 168, 478)
-        ' 表示欄と同じ内容のラベル（この版では使いません）
+        ' 表示欄と同じ内容のラベル（表示しません）
         LblNameKanji = newLabel(PnlPersonal, "", 88, 70, False)
         LblSex = newLabel(PnlPersonal, "", 428, 111, False)
         LblAddress1 = newLabel(PnlPersonal, "", 88, 142, False)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 受付画面の基底（FormBasisAcceptBase の残りの部分）：受付種別、マスタの読み込み、受付後のラベルの印刷、背景画像、
+''' 受付画面の基底（FormBasisAcceptBase の部分クラス）：受付種別、マスタの読み込み、受付後のラベルの印刷、背景画像、
 ''' ラベル用のバーコード・名簿番号の文字列、投票情報の名称列。
 ''' </summary>
 Partial Public Class FormBasisAcceptBase
@@ -99,8 +99,8 @@ Partial Public Class FormBasisAcceptBase
     End Function
 
     ''' <summary>
-    ''' 投票情報に名称列 投票事由T、投票方法T、不在施設番号T、不在請求方法T を加えます。この版には各コードの名称マスタが
-    ''' ないため、名称はコードの文字列です。bolOverwrite なら既にある名称列も書き直します。
+    ''' 投票情報に名称列 投票事由T、投票方法T、不在施設番号T、不在請求方法T を加えます。名称はコードの
+    ''' 文字列です。bolOverwrite なら既にある名称列も書き直します。
     ''' </summary>
     Protected Sub GetVoterVoteInfoSetNameColumns(ByRef datVoteInfo As DataTable, ByVal bolOverwrite As Boolean)
         For Each strColumn As String In {"投票事由", "投票方法", "不在施設番号", "不在請求方法"}

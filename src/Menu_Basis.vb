@@ -1,6 +1,6 @@
 ''' <summary>
 ''' メニュー画面の基底フォーム。トグル（BtnMenuK）は自分のパネル（PnlMenuK、なければ PnlMenuK0）を横に表示し、
-''' ボタンはこの版にある画面を開きます。PnlControl のログアウトボタンはセッションを終えてログイン画面に戻ります。
+''' ボタンは MenuForms にある画面を開きます。PnlControl のログアウトボタンはセッションを終えてログイン画面に戻ります。
 ''' </summary>
 Public Class Menu_Basis
     Inherits Form
@@ -10,7 +10,7 @@ Public Class Menu_Basis
     Protected Friend WithEvents BtnLogout As Button
     Protected ReadOnly Index As Integer
 
-    ''' <summary>メニューボタンが開く画面。ここにないボタンの画面はこの版にありません。</summary>
+    ''' <summary>メニューボタンが開く画面。ここにないボタンは画面を開きません。</summary>
     Private Shared ReadOnly MenuForms As New Dictionary(Of String, Func(Of Form)) From {
         {"BtnMenu8", Function() New 署名簿_検索登録},
         {"BtnMenu601", Function() New 情報修正_個人情報修正},

@@ -9,7 +9,7 @@ Public Class 情報修正_Basis
         Me.KeyPreview = True
     End Sub
 
-    ''' <summary>氏名・住所欄のフォント。外字フォントの設定はこの版にないので、画面のフォントのものです。</summary>
+    ''' <summary>氏名・住所欄のフォント。画面のフォントのものです。</summary>
     Public Function GetFontFamilyForPersonal() As FontFamily
         Return Me.Font.FontFamily
     End Function

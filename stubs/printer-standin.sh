@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Printer stand-in for Mirenia (see shared PLAN.md, "Printer stand-in").
+# Printer stand-in for Mirenia.
 # Installs CUPS and Debian's printer-driver-cups-pdf if missing, starts cupsd if it is not running,
 # and makes the cups-pdf queue "PDF" the default printer. Each print job then becomes a PDF file in
 # the submitting user's ~/PDF (root: /root/PDF). That folder is cups-pdf's "Out ${HOME}/PDF" line in

@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# SQL Server stand-in for Mirenia (see shared PLAN.md, "Database").
+# SQL Server stand-in for Mirenia.
 # Starts a private MariaDB server (not the system service) with --sql-mode=MSSQL, so the program's
 # SQL Server dialect ([brackets], N'...') is accepted, then (re)creates the database `mirenia` and
 # loads src/Schema.sql into it. Installs Debian's mariadb-server/-client if they are missing.
