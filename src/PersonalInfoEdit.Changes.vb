@@ -3,7 +3,6 @@ Option Compare Text
 Imports System.Data.Common
 
 Partial Public Class 情報修正_個人情報修正
-    Inherits 情報修正_Basis
 
     '個人情報項目名称
 

@@ -3,7 +3,6 @@ Option Compare Text
 Imports System.Data.OleDb
 
 Partial Public Class 上流連携_当日用分割処理
-    Inherits 上流連携_Basis
 
     ''' <summary>
     ''' These fields are shared by both exports, and mdbDatabase, mdbAdapter and mdbDataSet must be
@@ -109,8 +108,8 @@ Partial Public Class 上流連携_当日用分割処理
 
                     ' DateTime.MinValue is taken to mean no date, and such a field is written as
                     ' DBNull.
-                    Dim wOKIL As DateTime = GetDate(.Rows(ir).Item("異動処理日"))
-                    If Not wOKIL = DateTime.MinValue Then
+                    Dim wDate As DateTime = GetDate(.Rows(ir).Item("異動処理日"))
+                    If Not wDate = DateTime.MinValue Then
                         mdbDataRow("異動処理日") = GetDate(.Rows(ir).Item("異動処理日"))
                     Else
                         mdbDataRow("異動処理日") = DBNull.Value
@@ -118,8 +117,8 @@ Partial Public Class 上流連携_当日用分割処理
 
                     mdbDataRow("異動修正区分") = GetInteger(.Rows(ir).Item("異動修正区分"))
 
-                    wOKIL = GetDate(.Rows(ir).Item("UpdateTime"))
-                    If Not wOKIL = DateTime.MinValue Then
+                    wDate = GetDate(.Rows(ir).Item("UpdateTime"))
+                    If Not wDate = DateTime.MinValue Then
                         mdbDataRow("UpdateTime") = GetDate(.Rows(ir).Item("UpdateTime"))
                     Else
                         mdbDataRow("UpdateTime") = DBNull.Value

@@ -1,11 +1,10 @@
 Option Compare Text
 
 Partial Public Class 上流連携_当日用分割処理
-  Inherits 上流連携_Basis
 
-#Region "出荷実績_回収データ"
+#Region "KEN データ"
 
-#Region "体系商品マスタMDB出力モジュール"
+#Region "KEN_add・KEN_add2 MDB出力モジュール"
 
   'KEN_add出力処理
   Private Function exportKEN_add(ByVal wExeDate As Date, ByVal wExeID As String) As Boolean

@@ -3,7 +3,6 @@ Option Compare Text
 Imports System.Data.OleDb
 
 Partial Public Class 上流連携_当日用分割処理
-    Inherits Mirenia.上流連携_Basis
 
     ' メッセージマスタのエクスポート
     Private Function exportMessageMaster(ByVal wExeDate As DateTime, ByVal wExeID As String) As Boolean

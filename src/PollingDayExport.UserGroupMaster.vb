@@ -3,7 +3,6 @@ Option Compare Text
 Imports System.Data.OleDb
 
 Partial Public Class 上流連携_当日用分割処理
-    Inherits 上流連携_Basis
 
     ''=========================================================================================
     ''　機能：ユーザー情報テーブルのデータを更新処理する

@@ -1,7 +1,6 @@
 Option Compare Text
 
 Partial Public Class 上流連携_当日用分割処理
-    Inherits 上流連携_Basis
 
     ''' <summary>
     ''' 投票情報の書き出し

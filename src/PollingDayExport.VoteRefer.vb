@@ -3,7 +3,6 @@ Option Compare Text
 Imports System.Data.OleDb
 
 Partial Public Class 上流連携_当日用分割処理
-    Inherits 上流連携_Basis
 
    
     ''' <summary>
@@ -17,7 +16,7 @@ Partial Public Class 上流連携_当日用分割処理
         ' message.
         If (AppGlobal.DB Is Nothing = True) Then Return False
         If (AppGlobal.DB.IsCreated = False) Then Return False
-        Dim strMdbPath As String
+        Dim strSelectSQL As String
         Dim strSql As String
         Dim ret As Integer
         Dim dt As DataTable = Nothing
@@ -48,8 +47,8 @@ Partial Public Class 上流連携_当日用分割処理
             ' be attached before Update runs.
             cbuilder = New OleDbCommandBuilder(mdbAdapter)
             '一括更新処理。データセットのデータを出力用テーブルに書き込む
-            strMdbPath = "SELECT * FROM 投票立会人情報;"
-            oleCommand = New OleDbCommand(strMdbPath, mdbDatabase.mConnection)
+            strSelectSQL = "SELECT * FROM 投票立会人情報;"
+            oleCommand = New OleDbCommand(strSelectSQL, mdbDatabase.mConnection)
             mdbAdapter.SelectCommand = oleCommand
             ' Fill loads the rows already in the output table as unchanged, so Update sends only
             ' the rows added in the loop.
@@ -153,7 +152,7 @@ Partial Public Class 上流連携_当日用分割処理
         ' polling-record tally table.
         If (AppGlobal.DB Is Nothing = True) Then Return False
         If (AppGlobal.DB.IsCreated = False) Then Return False
-        Dim strMdbPath As String
+        Dim strSelectSQL As String
         Dim strSql As String
         Dim ret As Integer
         Dim dt As DataTable = Nothing
@@ -179,8 +178,8 @@ Partial Public Class 上流連携_当日用分割処理
         Try
             cbuilder = New OleDbCommandBuilder(mdbAdapter)
             '一括更新処理。データセットのデータを出力用テーブルに書き込む
-            strMdbPath = "SELECT * FROM 投票録集計情報;"
-            oleCommand = New OleDbCommand(strMdbPath, mdbDatabase.mConnection)
+            strSelectSQL = "SELECT * FROM 投票録集計情報;"
+            oleCommand = New OleDbCommand(strSelectSQL, mdbDatabase.mConnection)
             mdbAdapter.SelectCommand = oleCommand
             mdbAdapter.Fill(mdbDataSet, "投票録集計情報")
             mdbDataTable = mdbDataSet.Tables("投票録集計情報")

@@ -2,7 +2,6 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 Partial Public Class 上流連携_当日用分割処理
-	Inherits 上流連携_Basis
 	
 
 	''' <summary>
