@@ -303,7 +303,7 @@ Public Class FormBasisAccept
     End Sub
 
     Protected Overridable Overloads Sub Initialize(ByRef frmOwner As Form, ByRef intFormIndex As Integer)
-        Initialize(CStr(Nothing), frmOwner, intFormIndex)
+        Initialize(Nothing, frmOwner, intFormIndex)
     End Sub
 
     ''' <summary>背景画像、マスタ、検索キーの項目名を設定し、選挙人を表示していない状態にします。</summary>

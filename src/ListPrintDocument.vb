@@ -52,11 +52,11 @@ Public Class ListPrintDocument
         Dim y As Single = area.Top
         g.DrawString(mTitle, mTitleFont, Brushes.Black, area.Left, y)
         y += mTitleFont.GetHeight(100 * k) + 8 * k
-        drawLine(g, area.Left, y, widths, scale, lineHeight, mTable.Columns.Cast(Of DataColumn).Select(Function(col) col.ColumnName).ToArray)
+        drawRow(g, area.Left, y, widths, scale, lineHeight, mTable.Columns.Cast(Of DataColumn).Select(Function(col) col.ColumnName).ToArray)
         y += lineHeight
         g.DrawLine(Pens.Black, area.Left, y - 2 * k, area.Right, y - 2 * k)
         Do While mRow < mTable.Rows.Count AndAlso y + lineHeight <= area.Bottom - lineHeight
-            drawLine(g, area.Left, y, widths, scale, lineHeight, mTable.Rows(mRow).ItemArray.Select(Function(v) v.ToString).ToArray)
+            drawRow(g, area.Left, y, widths, scale, lineHeight, mTable.Rows(mRow).ItemArray.Select(Function(v) v.ToString).ToArray)
             y += lineHeight
             mRow += 1
         Loop
@@ -64,7 +64,7 @@ Public Class ListPrintDocument
         e.HasMorePages = mRow < mTable.Rows.Count
     End Sub
 
-    Private Sub drawLine(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal widths() As Single, ByVal scale As Single, ByVal lineHeight As Single, ByVal texts() As String)
+    Private Sub drawRow(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal widths() As Single, ByVal scale As Single, ByVal lineHeight As Single, ByVal texts() As String)
         For c As Integer = 0 To texts.Length - 1
             g.DrawString(texts(c), mFont, Brushes.Black, New RectangleF(x, y, widths(c) * scale, lineHeight))
             x += widths(c) * scale

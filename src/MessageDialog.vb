@@ -12,12 +12,12 @@ End Enum
 Public Class MessageDialog
     ''' <summary>メッセージを表示し、OK（問い合わせ以外は常に）なら True を返します。</summary>
     Public Function Show(ByVal owner As Form, ByVal id As MessageID, ByVal ParamArray args() As String) As Boolean
-        Dim rows As DataTable = AppGlobal.DB.GetDataTable("SELECT [メッセージ],[ボックスタイトル],[アイコン種別] FROM [メッセージマスタ] WHERE [ID] = @p0;", CInt(id))
-        If rows.Rows.Count = 0 Then Throw New ExceptionCommon("メッセージマスタに ID " & CInt(id) & " がありません。")
-        Dim text As String = String.Format(CStr(rows.Rows(0)("メッセージ")), args).Replace("↓", vbCrLf)
+        Dim table As DataTable = AppGlobal.DB.GetDataTable("SELECT [メッセージ],[ボックスタイトル],[アイコン種別] FROM [メッセージマスタ] WHERE [ID] = @p0;", CInt(id))
+        If table.Rows.Count = 0 Then Throw New ExceptionCommon("メッセージマスタに ID " & CInt(id) & " がありません。")
+        Dim text As String = String.Format(CStr(table.Rows(0)("メッセージ")), args).Replace("↓", vbCrLf)
         Dim icons() As MessageBoxIcon = {MessageBoxIcon.None, MessageBoxIcon.Information, MessageBoxIcon.Warning, MessageBoxIcon.Error, MessageBoxIcon.Question}
-        Dim icon As MessageBoxIcon = icons(CInt(rows.Rows(0)("アイコン種別")))
+        Dim icon As MessageBoxIcon = icons(CInt(table.Rows(0)("アイコン種別")))
         Dim buttons As MessageBoxButtons = If(icon = MessageBoxIcon.Question, MessageBoxButtons.OKCancel, MessageBoxButtons.OK)
-        Return MessageBox.Show(owner, text, CStr(rows.Rows(0)("ボックスタイトル")), buttons, icon) = DialogResult.OK
+        Return MessageBox.Show(owner, text, CStr(table.Rows(0)("ボックスタイトル")), buttons, icon) = DialogResult.OK
     End Function
 End Class

@@ -12,9 +12,9 @@ Public Class iClass
 
     ''' <summary>端末（コンピュータ名）の受付窓口（[汎用マスタ] TERMINAL の AcceptPlaceCode、なければ空）を返します。</summary>
     Public Shared Function ConvPC_Mado(ByVal strComputerName As String) As String
-        Dim rows As DataTable = AppGlobal.DB.GetDataTable("SELECT [DataS] FROM [汎用マスタ] WHERE [ID] = 'TERMINAL' AND [設定端末] = @p0 AND [CodeS] = 'AcceptPlaceCode';", strComputerName)
-        If rows.Rows.Count = 0 OrElse IsDBNull(rows.Rows(0)("DataS")) Then Return ""
-        Return CStr(rows.Rows(0)("DataS"))
+        Dim table As DataTable = AppGlobal.DB.GetDataTable("SELECT [DataS] FROM [汎用マスタ] WHERE [ID] = 'TERMINAL' AND [設定端末] = @p0 AND [CodeS] = 'AcceptPlaceCode';", strComputerName)
+        If table.Rows.Count = 0 OrElse IsDBNull(table.Rows(0)("DataS")) Then Return ""
+        Return CStr(table.Rows(0)("DataS"))
     End Function
 
     ''' <summary>受付窓口（受付場所コード）で受け付ける開票区（開票区名、開票区コード）を返します。</summary>

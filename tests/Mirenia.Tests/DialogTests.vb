@@ -47,7 +47,7 @@ Public Class DialogTests
         Voter(970001, #4/25/2027#, "971", 1, "A")
         Voter(970002, #4/25/2027#, "971", 2, "A")
         Voter(970003, #4/25/2027#, "972", 1, "A")
-        Dim Instance As 情報修正_個人情報一括修正 = New 情報修正_個人情報一括修正(c)
+        Dim frm As 情報修正_個人情報一括修正 = New 情報修正_個人情報一括修正(c)
         WhileShown(Of 情報修正_個人情報一括修正)(
             Sub(f)
                 f.CmbPolls.SelectedItem = f.CmbPolls.Items.Cast(Of CodeItemString).Single(Function(i) i.Code = "971")
@@ -57,8 +57,8 @@ Public Class DialogTests
                 Messages.Clear()
                 Answering(DialogResult.Yes, Sub() f.BtnUpdate.PerformClick())
                 Assert.Contains(Messages, Function(m) m.Contains("2 件修正しました"))
-            End Sub, Sub() Instance.ShowDialog())
-        Instance.Dispose()
+            End Sub, Sub() frm.ShowDialog())
+        frm.Dispose()
         Dim rows = AppGlobal.DB.GetDataTable("SELECT [個人番号],[選挙人属性] FROM [選挙人台帳] WHERE [個人番号] BETWEEN 970001 AND 970003 ORDER BY [個人番号];")
         Assert.Equal({"B", "B", "A"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("選挙人属性"))).ToArray)
     End Sub

@@ -1,6 +1,6 @@
 ''' <summary>４か月抹消一括登録（情報修正_４ヶ月抹消一括 / 一覧形式）のテスト。基準日は 1990/06/15（他の行と重ならない日付）。</summary>
 Public Class FourMonthRemovalTests
-    Private Shared Sub AddVoter(ByVal no As Long, ByVal code As Integer, ByVal day As Integer)
+    Private Shared Sub AddVoterChange(ByVal no As Long, ByVal code As Integer, ByVal day As Integer)
         Run("INSERT INTO [選挙人台帳] ([個人番号],[名簿区分],[執行日],[漢字氏名]) SELECT @p0,'0','2027-04-25',@p1 FROM DUAL WHERE NOT EXISTS (SELECT * FROM [選挙人台帳] WHERE [個人番号]=@p0);", no, "試験" & no)
         Run("INSERT INTO [選挙人異動情報] ([個人番号],[名簿区分],[執行日],[異動事由種別],[異動事由コード],[異動日]) VALUES (@p0,'0','2027-04-25',2,@p1,@p2);", no, code, day)
     End Sub
@@ -14,8 +14,8 @@ Public Class FourMonthRemovalTests
     Public Sub MoveFiveMonthsOldIsRegisteredAndThreeMonthsOldIsNot()
         SignIn()
         Reset()
-        AddVoter(900801, 21, 19900115)
-        AddVoter(900802, 21, 19900315)
+        AddVoterChange(900801, 21, 19900115)
+        AddVoterChange(900802, 21, 19900315)
         Using frm As New 情報修正_４ヶ月抹消一括
             frm.Show()
             frm.BaseDateTextbox.Text = "1990/06/15"
@@ -37,10 +37,10 @@ Public Class FourMonthRemovalTests
     Public Sub VoterWithTheRowIsNotTakenAgainAndTheCheckboxOmitsItsCode()
         SignIn()
         Reset()
-        AddVoter(900803, 21, 19900115)
-        AddVoter(900803, 33, 19900201)
-        AddVoter(900804, 21, 19900115)
-        AddVoter(900804, 32, 19900201)
+        AddVoterChange(900803, 21, 19900115)
+        AddVoterChange(900803, 33, 19900201)
+        AddVoterChange(900804, 21, 19900115)
+        AddVoterChange(900804, 32, 19900201)
         Using frm As New 情報修正_一覧形式_４ヶ月抹消一括
             frm.Show()
             frm.BaseDateTextbox.Text = "1990/06/15"

@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>個人情報修正（情報修正_個人情報修正）：宛名番号での検索、変更、更新。</summary>
 Public Class PersonalInfoTests
-    Private Const NO As Long = 900601
+    Private Const PersonNo As Long = 900601
 
     Private Shared Function Ctl(Of T As Control)(ByVal frm As Form, ByVal name As String) As T
         Return CType(frm.Controls.Find(name, True)(0), T)
@@ -10,12 +10,12 @@ Public Class PersonalInfoTests
 
     Private Shared Function Open() As 情報修正_個人情報修正
         For Each table In {"選挙人異動情報", "選挙人台帳付帯情報", "選挙人台帳"}
-            Run("DELETE FROM [" & table & "] WHERE [個人番号] = @p0;", NO)
+            Run("DELETE FROM [" & table & "] WHERE [個人番号] = @p0;", PersonNo)
         Next
         Run("INSERT INTO [選挙人台帳] ([個人番号],[名簿区分],[執行日],[投票区コード],[簿冊番号],[頁番号],[行番号],[性別],[カナ氏名],[生年月日]) " &
-            "VALUES (@p0,'0','2027-04-25','001',1,2,3,1,'テスト タロウ',19800102);", NO)
+            "VALUES (@p0,'0','2027-04-25','001',1,2,3,1,'テスト タロウ',19800102);", PersonNo)
         Run("INSERT INTO [選挙人異動情報] ([個人番号],[名簿区分],[執行日],[異動事由種別],[異動事由コード],[異動届出日],[異動日]) " &
-            "VALUES (@p0,'0','2027-04-25',1,11,20270101,20270101);", NO)
+            "VALUES (@p0,'0','2027-04-25',1,11,20270101,20270101);", PersonNo)
         SignIn()
         Dim frm As New 情報修正_個人情報修正
         frm.Show()
@@ -25,7 +25,7 @@ Public Class PersonalInfoTests
 
     Private Shared Function OpenFound() As 情報修正_個人情報修正
         Dim frm = Open()
-        frm.PersonNoTextbox.Text = CStr(NO)
+        frm.PersonNoTextbox.Text = CStr(PersonNo)
         Ctl(Of Button)(frm, "CollationButton").PerformClick()
         Return frm
     End Function
@@ -52,7 +52,7 @@ Public Class PersonalInfoTests
             Messages.Clear()
             Answering(DialogResult.Yes, Sub() Ctl(Of Button)(frm, "UpdateButton").PerformClick())
             Assert.Contains("【カナ氏名】", Messages(0))
-            Assert.Equal("ヘンコウ タロウ", AppGlobal.DB.GetDataTable("SELECT [カナ氏名] FROM [選挙人台帳] WHERE [個人番号]=@p0;", NO).Rows(0)(0))
+            Assert.Equal("ヘンコウ タロウ", AppGlobal.DB.GetDataTable("SELECT [カナ氏名] FROM [選挙人台帳] WHERE [個人番号]=@p0;", PersonNo).Rows(0)(0))
             Assert.Equal("ヘンコウ タロウ", grid(1, 3).Value)
         End Using
     End Sub
@@ -67,7 +67,7 @@ Public Class PersonalInfoTests
             wChange.Rows.Add("", "", "1", "11", "20270101", "20270101")
             wChange.Rows.Add("", "", "1", "11", "20270301", "20270301")
             wChange.Rows.Add("", "", "2", "21", "20270301", "20270301")
-            Dim args() As Object = {wChange, NO, "0", New Date(2027, 4, 25)}
+            Dim args() As Object = {wChange, PersonNo, "0", New Date(2027, 4, 25)}
             Assert.True(CBool(GetType(情報修正_個人情報修正).GetMethod("checkChangeInsOrUpd", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, args)))
             Assert.Equal({"0", "2", "1"}, wChange.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
         End Using
@@ -87,7 +87,7 @@ Public Class PersonalInfoTests
             Assert.DoesNotContain("死亡", Messages(0))
 
             Answering(DialogResult.Yes, Sub() Ctl(Of Button)(frm, "UpdateButton").PerformClick())
-            Dim rows = AppGlobal.DB.GetDataTable("SELECT [異動事由コード],[異動日] FROM [選挙人異動情報] WHERE [個人番号]=@p0 ORDER BY 1;", NO).Rows
+            Dim rows = AppGlobal.DB.GetDataTable("SELECT [異動事由コード],[異動日] FROM [選挙人異動情報] WHERE [個人番号]=@p0 ORDER BY 1;", PersonNo).Rows
             Assert.Equal({"11:20270101", "21:20270301"}, rows.Cast(Of DataRow).Select(Function(r) r(0) & ":" & r(1)))
         End Using
     End Sub
@@ -97,8 +97,8 @@ Public Class PersonalInfoTests
         Using frm = Open()
             Messages.Clear()
             Answering(DialogResult.OK, Sub() Ctl(Of Button)(frm, "CollationButton").PerformClick())
-            Run("DELETE FROM [選挙人台帳] WHERE [個人番号] = @p0;", NO + 1)
-            frm.PersonNoTextbox.Text = CStr(NO + 1)
+            Run("DELETE FROM [選挙人台帳] WHERE [個人番号] = @p0;", PersonNo + 1)
+            frm.PersonNoTextbox.Text = CStr(PersonNo + 1)
             Answering(DialogResult.OK, Sub() Ctl(Of Button)(frm, "CollationButton").PerformClick())
             Assert.Equal(2, Messages.Count)
             Assert.Contains("検索条件を入力してください", Messages(0))
