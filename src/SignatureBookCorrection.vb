@@ -554,7 +554,7 @@ Public Class 署名簿_補正登録
 
         Dim WorkDate As DateTime        '物理日付
 
-        '誕生日をDATE型に変換
+        '入力された月日をDATE型に変換
         Try
             ' With no year in the format, ParseExact takes the current year. Input that is not
             ' MMdd comes back unchanged, such as an already formatted date or "0229" outside a
